@@ -32,6 +32,12 @@ Partial Public Class MainForm
         ' setting already in place.
         CheckCharacterSet()
 
+        'Check for a newer version when the user asked for it
+        If My.Settings.CheckForUpdate = True Then
+            GetCurrentVersion()
+            CheckforUpdateForm.Show()
+        End If
+
         'Set up setup help form, which also holds the help hints
         If My.Settings.ShowSetupHelp = True Then
             ' The checkbox is synced to the saved setting before the dialog is shown, so the
@@ -57,7 +63,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub MenuItemExit_Click(sender As Object, e As EventArgs)
+    Private Sub MenuItemExit_Click(sender As Object, e As EventArgs) Handles menuitemExit.Click
         Close()
     End Sub
 
@@ -69,7 +75,7 @@ Partial Public Class MainForm
         AchTreeViewAdv.Nodes.Clear()
     End Sub
 
-    Private Sub OpenFileDialogSetEQFolderToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OpenFileDialogSetEQFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetEverQuestFolderLocationToolStripMenuItem.Click
         SetupWizardDialog1.LabelSetupWizard1Label2.Text = "Use this window to change the setting of the folder for your EverQuest output files.  By default this is your EverQuest folder." & vbCrLf & vbCrLf &
             "Current output file folder: " & My.Settings.EQFolderLocation
         SetupWizardDialog1.ButtonCancel.Text = "Cancel"
@@ -79,15 +85,15 @@ Partial Public Class MainForm
         CheckEQFolderLocationConfig()
     End Sub
 
-    Private Sub HelpAboutToolstripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub HelpAboutToolstripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
         AboutBox.ShowDialog()
     End Sub
 
-    Private Sub AddEditCharactersToolstripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AddEditCharactersToolstripMenuItem_Click(sender As Object, e As EventArgs) Handles AddEditCharactersToolStripMenuItem.Click
         CharacterForm.ShowDialog()
     End Sub
 
-    Private Sub DataGridViewAllItems_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridViewAllItems_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewAllItems.CellContentClick
         'When clicking on AllaLink, Lucy or Magelo button...must use ID, not items to get correct source on Lucy link
         If e.ColumnIndex = DataGridViewAllItems.Columns("Link_Button").Index And e.RowIndex <> -1 Then
             ' The ID is read from a column a fixed distance to the right of the clicked button,
@@ -118,15 +124,15 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub SetupHelpToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SetupHelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SetupHelpToolStripMenuItem.Click
         DialogSetupHelp.Show()
     End Sub
 
-    Private Sub ReloadoutputFilesToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ReloadoutputFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReloadoutputFilesToolStripMenuItem.Click
         Application.Restart()
     End Sub
 
-    Private Sub LicenseToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub LicenseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LicenseToolStripMenuItem.Click
         LicenseForm.Show()
     End Sub
 
@@ -135,7 +141,7 @@ Partial Public Class MainForm
     ''' checked radio button picks the site, so each column has one block for each of the three
     ''' sites.
     ''' </summary>
-    Private Sub C1WornDataGridView_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub C1WornDataGridView_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles WornDataGridView.CellContentClick
 
         'Slot0
         If e.ColumnIndex = WornDataGridView.Columns("DataGridViewTextBoxColumn9").Index And e.RowIndex <> -1 And ItemLucyRadioButton.Checked Then ' Prevent it from executing code for the column header
@@ -311,11 +317,11 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBoxSearch_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSearch.TextChanged
         SearchAndFilter()
     End Sub
 
-    Private Sub TabControlInventory_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControlInventory_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControlInventory.SelectedIndexChanged
         'Shows the search controls only on the Sort All Items tab
         'and sets focus on the search box there
         If TabControlInventory.SelectedTab Is AllItemsTabPage Then
@@ -330,7 +336,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub ButtonSearch_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonSearch_Click(sender As Object, e As EventArgs) Handles ButtonSearch.Click
         'When the user clicks the X on the search button, it clears the search filter, resets the number(s) of rows labels
         'and it resets the search button to the current appearance and then sets focus on the textbox to continue to type in it
         TextBoxSearch.Text = ""
@@ -346,7 +352,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter1_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter1.Click
         ClearButtons()
         ToolStripButtonCharacter1.Checked = True
         ' This bold font is built from the button's current font. Buttons 2 to 14 all derive
@@ -359,7 +365,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter2_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter2.Click
         ClearButtons()
         ToolStripButtonCharacter2.Checked = True
         ToolStripButtonCharacter2.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -368,7 +374,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter3_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter3.Click
         ClearButtons()
         ToolStripButtonCharacter3.Checked = True
         ToolStripButtonCharacter3.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -377,7 +383,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter4_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter4.Click
         ClearButtons()
         ToolStripButtonCharacter4.Checked = True
         ToolStripButtonCharacter4.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -386,7 +392,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter5_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter5_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter5.Click
         ClearButtons()
         ToolStripButtonCharacter5.Checked = True
         ToolStripButtonCharacter5.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -395,7 +401,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter6_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter6.Click
         ClearButtons()
         ToolStripButtonCharacter6.Checked = True
         ToolStripButtonCharacter6.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -404,7 +410,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter7_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter7.Click
         ClearButtons()
         ToolStripButtonCharacter7.Checked = True
         ToolStripButtonCharacter7.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -413,7 +419,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter8_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter8.Click
         ClearButtons()
         ToolStripButtonCharacter8.Checked = True
         ToolStripButtonCharacter8.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -422,7 +428,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter9_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter9.Click
         ClearButtons()
         ToolStripButtonCharacter9.Checked = True
         ToolStripButtonCharacter9.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -431,7 +437,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter10_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter10.Click
         ClearButtons()
         ToolStripButtonCharacter10.Checked = True
         ToolStripButtonCharacter10.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -440,7 +446,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter11_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter11_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter11.Click
         ClearButtons()
         ToolStripButtonCharacter11.Checked = True
         ToolStripButtonCharacter11.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -449,7 +455,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter12_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter12.Click
         ClearButtons()
         ToolStripButtonCharacter12.Checked = True
         ToolStripButtonCharacter12.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -458,7 +464,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter13_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter13_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter13.Click
         ClearButtons()
         ToolStripButtonCharacter13.Checked = True
         ToolStripButtonCharacter13.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)
@@ -467,7 +473,7 @@ Partial Public Class MainForm
     End Sub
 
 
-    Private Sub ToolStripButtonCharacter14_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButtonCharacter14_Click(sender As Object, e As EventArgs) Handles ToolStripButtonCharacter14.Click
         ClearButtons()
         ToolStripButtonCharacter14.Checked = True
         ToolStripButtonCharacter14.Font = New Font(ToolStripButtonCharacter1.Font, FontStyle.Bold)

@@ -116,10 +116,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    ''' <summary>
-    ''' Without a Handles clause, this runs only if it is attached with AddHandler.
-    ''' </summary>
-    Private Sub TabControlCharacter1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControlCharacter1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControlCharacter1.SelectedIndexChanged
         ' Reloads only when the shown character differs from the one last loaded, so switching
         ' tabs does not rebuild the tree each time.
         If TabControlCharacter1.SelectedTab Is AchievementsTabPage And AchievementsCharacter <> CharacterToShow Then
@@ -163,7 +160,7 @@ Partial Public Class MainForm
         DialogLoading.LoadingProgressBar.Value = 100
         DialogLoading.Close()
     End Sub
-    Private Sub ToolStrip1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStrip1_Click(sender As Object, e As EventArgs) Handles ToolStrip1.Click
         AchievementsSearchResultsTextBox.Clear()
         AchievementsSearchTextBox.Clear()
     End Sub
@@ -196,10 +193,9 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Without a Handles clause, this runs only if it is attached with AddHandler. The ID button
-    ''' and URL choices apply only to the worn tab.
+    ''' The ID button and URL choices apply only to the worn tab.
     ''' </summary>
-    Private Sub TabControlCharacter1_Click(sender As Object, e As EventArgs)
+    Private Sub TabControlCharacter1_Click(sender As Object, e As EventArgs) Handles TabControlCharacter1.Click
         If TabControlCharacter1.SelectedTab Is C1WornTabPage Then
             ShowHideIDButton.Visible = True
             URLChoiceGroupBox.Visible = True
@@ -242,7 +238,7 @@ Partial Public Class MainForm
         AchievementsSearchTextBox.SelectionLength = 0
     End Sub
 
-    Private Sub WornDataGridView_CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub WornDataGridView_CellMouseEnter(sender As Object, e As DataGridViewCellEventArgs) Handles WornDataGridView.CellMouseEnter
         ' Columns 0 and 2, every fourth column from 2 to 26, and all columns past 26 never show
         ' the hand cursor.
         If e.ColumnIndex = 0 Or e.ColumnIndex = 2 Or e.ColumnIndex = 6 Or e.ColumnIndex = 10 Or e.ColumnIndex = 14 Or e.ColumnIndex = 18 Or e.ColumnIndex = 22 Or e.ColumnIndex = 26 Or e.ColumnIndex > 26 Then
@@ -264,7 +260,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub WornDataGridView_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub WornDataGridView_MouseLeave(sender As Object, e As EventArgs) Handles WornDataGridView.MouseLeave
         WornDataGridView.Cursor = Cursors.Default
     End Sub
 

@@ -72,4 +72,9 @@ Module PublicDimModule
     ''' </summary>
     Public CharacterAchievementsFileLastWriteTime(14)
 
+    'Used by the achievements data table of AchieveDynModule and the path words of AchieveFunctionsModule
+    Public AchieveDataTable As New DataTable
+    Public NodeFirstWord, NodeSecondWord, NodeThirdWord As String
+    Public AchPathFirstWord, AchPathSecondWord, AchPathThirdWord, AchPathFourthWord As String
+
 End Module

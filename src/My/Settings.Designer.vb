@@ -113,6 +113,18 @@ Namespace My
                 Me("CheckForUpdate") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property iniFileFolder() As String
+            Get
+                Return CType(Me("iniFileFolder"),String)
+            End Get
+            Set
+                Me("iniFileFolder") = value
+            End Set
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,6 @@
+''' <summary>
+''' Shows where the settings (ini) file is kept; iniFolderSetForm sets its label.
+''' </summary>
+Public Class SetiniLocationForm
+
+End Class
