@@ -68,10 +68,10 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' This handles both FormClosing and Closing, so it runs twice on one close. The second Clear
-    ''' finds the collection already empty.
+    ''' Takes FormClosingEventArgs, so it handles FormClosing only: Closing may pass a plain
+    ''' CancelEventArgs.
     ''' </summary>
-    Private Sub MainForm_Closing(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing, Me.Closing
+    Private Sub MainForm_Closing(ByVal Sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         AchTreeViewAdv.Nodes.Clear()
     End Sub
 
