@@ -54,6 +54,10 @@ Friend Module TestSupport
         Settings.ShowSetupHelp = False
         Settings.CheckForUpdate = False
         Settings.Save()
+        ' As at a new start, before anything is loaded.
+        Array.Clear(CharacterName, 0, CharacterName.Length)
+        Array.Clear(CharacterServer, 0, CharacterServer.Length)
+        TotalNumberOfCharacters = 0
     End Sub
 
     ''' <summary>
@@ -79,15 +83,14 @@ Friend Module TestSupport
             Sub()
                 For Each window In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
                     If window.Modal AndAlso window.Visible AndAlso handled.Add(window) Then
-                        timer.Stop()
                         Dim text = window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         If text IsNot Nothing Then
                             messages.Add(CStr(text.GetValue(window)))
                             window.Close()
                         Else
-                            answer(window)
+                            ' Answered after this tick, so that a window it opens gets its own tick.
+                            window.BeginInvoke(answer, window)
                         End If
-                        timer.Start()
                         Exit For
                     End If
                 Next

@@ -9,6 +9,6 @@ export EQIR_OUTPUT=/tmp/eqir-test-output EQIR_SAMPLE=$PWD/tests/data
 stubs/casefold-folder.sh "$EQIR_OUTPUT"
 trap 'fusermount -u "$EQIR_OUTPUT"' EXIT
 profile=$(mktemp -d)
-MONO_IOMAP=all XDG_CONFIG_HOME=$profile xvfb-run -a -s "-screen 0 1600x1000x24" \
+MONO_IOMAP=all XDG_DATA_HOME=$profile XDG_CONFIG_HOME=$profile xvfb-run -a -s "-screen 0 1600x1000x24" \
   dotnet test tests/EverQuestInventoryReport.Tests.vbproj --no-build "$@" \
   -- RunConfiguration.EnvironmentVariables.TMPDIR="$EQIR_OUTPUT/tmp"
