@@ -106,6 +106,8 @@ Module StartupModule
             TotalNumberOfItems += ItemLine.Count
         Next
 
+        ' The character tabs are hidden until there is a character to show.
+        MainForm.TabControlCharacter1.Visible = TotalNumberOfCharacters > 0
         MainForm.ToolStripButtonCharacter1.PerformClick()
     End Sub
 
