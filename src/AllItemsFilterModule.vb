@@ -22,6 +22,7 @@ Module AllItemsFilterModule
             True Then
             MainForm.LabelFilterState.Text = "Filter Off"
             MainForm.LabelFilterState.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
+            filtertext = ""
             MainForm.BindingSource1.RemoveFilter()
         Else
             filtertext = ""

@@ -148,8 +148,9 @@ Module LoadCharactersModule
 
         ' Runs after the grid has been refilled, so none of the new cells is left selected.
         MainForm.WornDataGridView.ClearSelection()
-        ' Clears any filter on BindingSource1. LabelFilterState is then hidden and reset to
-        ' "Filter Off" to match.
+        ' Clears any filter on BindingSource1 and the filter text that searches add to it.
+        ' LabelFilterState is then hidden and reset to "Filter Off" to match.
+        filtertext = ""
         MainForm.BindingSource1.RemoveFilter()
 
         DialogLoading.LoadingProgressBar.Value = 80
