@@ -117,7 +117,7 @@ Public Class AllItemsTests
     Sub DownKey_OnAllItemsMovesToTheGrid()
         Dim form = ShowAllItems()
         Assert.Same(form.TextBoxSearch, form.ActiveControl)
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {New KeyEventArgs(Keys.Down)})
+        Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Down))
         Assert.Same(form.DataGridViewAllItems, form.ActiveControl)
     End Sub
 
@@ -125,7 +125,7 @@ Public Class AllItemsTests
     Sub ItemLinks_ReachTheBrowserForTheClickedItem()
         Dim form = ShowAllItems()
         Dim row = form.DataGridViewAllItems.Rows.Cast(Of DataGridViewRow).Single(Function(item) CStr(item.Cells(0).Value) = "Silver Earring").Index
-        Dim contentClick = Sub(grid As DataGridView, column As Integer, rowIndex As Integer) GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(column, rowIndex)})
+        Dim contentClick = Sub(grid As DataGridView, column As Integer, rowIndex As Integer) Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(column, rowIndex))
         ' No browser can be started here: Process.Start refuses the page it is given.
         Dim refused = Sub(click As Action) Assert.Contains("Process.Start", Assert.ThrowsAny(Of Exception)(click).InnerException.StackTrace)
 

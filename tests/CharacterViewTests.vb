@@ -92,7 +92,7 @@ Public Class CharacterViewTests
         Dim root = tree.Nodes(1)
         Assert.False(root.Expanded)
         Dim click As New MouseEventArgs(MouseButtons.Left, 1, root.Bounds.X + 5, root.Bounds.Y + 5, 0)
-        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {click})
+        Raise(tree, "OnMouseClick", click)
         Assert.True(root.Expanded)
     End Sub
 
@@ -118,7 +118,7 @@ Public Class CharacterViewTests
         Dim form = StartBobAndAlice()
         Dim tree = ShowAchievements(form)
         form.AchievementsSearchTextBox.Text = "forest"
-        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.AchievementsSearchTextBox, {New KeyEventArgs(Keys.Enter)})
+        Raise(form.AchievementsSearchTextBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Equal("Search results (3 matches for 'forest'):", form.AchSearchResultsGroupBox.Text)
 
         form.ClearAchieveSearchButton.PerformClick()

@@ -121,6 +121,13 @@ Friend Module TestSupport
                End Sub
     End Function
 
+    ''' <summary>
+    ''' Raises a control's event as WinForms does, through its protected On... method.
+    ''' </summary>
+    Sub Raise(target As Control, onMethod As String, args As EventArgs)
+        target.GetType().GetMethod(onMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
+    End Sub
+
     Function AllControls(parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls
