@@ -24,6 +24,7 @@ Module AllItemsFilterModule
             MainForm.LabelFilterState.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
             filtertext = ""
             MainForm.BindingSource1.RemoveFilter()
+            NumberItemsRows()
         Else
             filtertext = ""
 

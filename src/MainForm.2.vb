@@ -13,12 +13,11 @@ Partial Public Class MainForm
         WornDataGridView.DoubleBuffered(True)
         DataGridViewAllItems.DoubleBuffered(True)
 
+        ' Upgrade copies user settings saved under a previous application version into the current
+        ' one and reloads them, so it runs before the version string is written.
+        My.Settings.Upgrade()
         'Set up version for tracking
         My.Settings.EQIRVersion = My.Application.Info.Version.ToString
-        ' Upgrade copies user settings saved under a previous application version into the current
-        ' one. Nothing here guards it, so it runs on every load, after the version string has been
-        ' written.
-        My.Settings.Upgrade()
 
         'Set up icon and basic components on the form
         Me.Icon = My.Resources.eqir

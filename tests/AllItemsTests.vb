@@ -103,6 +103,8 @@ Public Class AllItemsTests
                      End Sub)
         Assert.Equal("Filter Off", form.LabelFilterState.Text)
         Assert.Equal(24, form.DataGridViewAllItems.Rows.Count)
+        Assert.Equal("Rows: 24 / 24", form.LabelNumberOfRows.Text)
+        Assert.Equal("Items: 122 / 122", form.LabelNumberOfItems.Text)
     End Sub
 
     <Fact>

@@ -88,6 +88,7 @@ Public Class StartupTests
         Assert.True(update.Visible)
         Assert.True(update.UnabletoConnectLabel.Visible)
         Assert.StartsWith("Unable to connect", update.UnabletoConnectLabel.Text)
+        Assert.Equal("Your version: " & EverQuest_Inventory_Report.My.MyProject.Application.Info.Version.ToString, update.YourVersionLabel.Text)
         update.Check4UpdateCheckBox.Checked = False
         update.C4UCloseButton.PerformClick()
         Assert.False(Settings.CheckForUpdate)
