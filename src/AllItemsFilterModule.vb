@@ -15,6 +15,7 @@ Module AllItemsFilterModule
                 checkedItemsCount = checkedItemsCount + 1
             End If
         Next
+        filtertext = ""
         ' The filter is removed only when every character and all five storage boxes are checked.
         If checkedItemsCount = TotalNumberOfCharacters And AllItemsFilterForm.CheckBoxInventoryFilter.Checked =
             True And AllItemsFilterForm.CheckBoxREFilter.Checked = True And AllItemsFilterForm.CheckBoxSharedBank.Checked =
@@ -22,11 +23,9 @@ Module AllItemsFilterModule
             True Then
             MainForm.LabelFilterState.Text = "Filter Off"
             MainForm.LabelFilterState.Font = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular)
-            filtertext = ""
             MainForm.BindingSource1.RemoveFilter()
             NumberItemsRows()
         Else
-            filtertext = ""
 
             If AllItemsFilterForm.CheckBoxInventoryFilter.Checked = True Then
                 For i = 0 To AllItemsFilterForm.CheckedListBoxCharFilter.Items.Count - 1
