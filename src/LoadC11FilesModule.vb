@@ -517,6 +517,7 @@ Module LoadC11FilesModule
 
             ' Adds file to RichTextBox1
             MainForm.C11InventoryRichTextBox.Text = C11SharedInvStreamReader.ReadToEnd()
+            C11SharedInvStreamReader.Close()
 
 
             ' Sets shared write to true only if C11 inventory file found.  C4, C5 etc files will still write to shared.h2h file
@@ -627,6 +628,7 @@ Module LoadC11FilesModule
 
             ' Adds file to RichTextBox
             MainForm.C11RERichTextBox.Text = C11REStreamReader.ReadToEnd()
+            C11REStreamReader.Close()
 
         Else  ' The file could not be found
             ' The tab text below ends in "(not found)", and no rows are added to the table for

@@ -406,6 +406,7 @@ Module LoadC14FilesModule
                 ' and empty slots included.
                 Dim IFile As New System.IO.StreamReader(input)
                 MainForm.C14InventoryRichTextBox.Text = IFile.ReadToEnd
+                IFile.Close()
 
                 ' This is set only after an inventory file was actually read. Inventory files
                 ' loaded after this one skip their shared bank rows in the test above.
@@ -488,6 +489,7 @@ Module LoadC14FilesModule
                 ' The file is read again to show the raw text exactly as exported.
                 Dim REfile As New System.IO.StreamReader(input)
                 MainForm.C14RERichTextBox.Text = REfile.ReadToEnd
+                REfile.Close()
 
             Else
                 MainForm.C14RERichTextBox.Text = "The file " & input & " cannot be found."

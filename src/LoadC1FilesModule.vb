@@ -441,6 +441,7 @@ Module LoadC1FilesModule
                 ' The file is opened a second time to show its unparsed text, separately from the
                 ' parse above.
                 MainForm.Character1InventoryRichTextBox.Text = FIReader.ReadToEnd
+                FIReader.Close()
                 ' Set only on this success path. A missing file or an empty name leaves
                 ' SharedWrite unchanged.
                 SharedWrite = True
@@ -528,6 +529,7 @@ Module LoadC1FilesModule
                 Dim FIReader As System.IO.StreamReader
                 FIReader = New System.IO.StreamReader(fileName)
                 MainForm.C1RERichTextBox.Text = FIReader.ReadToEnd
+                FIReader.Close()
 
                 Dim finfo As System.IO.FileInfo
                 finfo = My.Computer.FileSystem.GetFileInfo(fileName)

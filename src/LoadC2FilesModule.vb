@@ -427,6 +427,7 @@ Module LoadC2FilesModule
                 ' This shows the whole file, heading and Empty lines included, whatever was added
                 ' to the table.
                 MainForm.character2InventoryRichTextBox.Text = strReader.ReadToEnd()
+                strReader.Close()
 
                 ' This is set only after the whole file has been read, so every shared bank row in
                 ' this file is added. Later loads in the same run skip rows whose FileName is
@@ -496,6 +497,7 @@ Module LoadC2FilesModule
                 ' file is opened a second time here.
                 Dim strReader As New StreamReader(BookFile)
                 MainForm.C2RERichTextBox.Text = strReader.ReadToEnd()
+                strReader.Close()
 
                 Dim RE1File As FileInfo
                 RE1File = My.Computer.FileSystem.GetFileInfo(BookFile)

@@ -431,6 +431,7 @@ Module LoadC3FilesModule
                 ' item table.
                 Dim sr As System.IO.StreamReader = New System.IO.StreamReader(textInvFile)
                 MainForm.Character3InventoryRichTextBox.Text = sr.ReadToEnd()
+                sr.Close()
 
                 ' This is set only after a file was actually read. If this character's file is
                 ' missing, the next inventory load still adds the shared bank rows.
@@ -519,6 +520,7 @@ Module LoadC3FilesModule
 
                 Dim sr As System.IO.StreamReader = New System.IO.StreamReader(textREFile)
                 MainForm.C3RERichTextBox.Text = sr.ReadToEnd()
+                sr.Close()
 
             Else
                 MainForm.C3RERichTextBox.Text = "The file " & textREFile & " cannot be found."

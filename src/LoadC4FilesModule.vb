@@ -393,6 +393,7 @@ Module LoadC4FilesModule
             ' The raw text pane shows the whole file as it is on disk, including the header and
             ' any lines that were skipped above.
             MainForm.C4InventoryRichTextBox.Text = sr.ReadToEnd()
+            sr.Close()
             ' Once this file has been read, SharedWrite stays True, so SharedBank rows from
             ' inventory files read later are not added to the item table a second time while the
             ' flag is set.
@@ -461,6 +462,7 @@ Module LoadC4FilesModule
             MainForm.C4RawRETabPage.Text = CharacterName(4) & "-RealEstate.txt " & MyFileInfo.LastWriteTime
             Dim sr As New System.IO.StreamReader(path)
             MainForm.C4RERichTextBox.Text = sr.ReadToEnd()
+            sr.Close()
         Else
             ' When the file is missing, the pane shows the full path that was looked up. Nothing
             ' is added to the item table in that case.

@@ -424,6 +424,7 @@ Module LoadC5FilesModule
                 ' the current culture.
                 Dim readInv As New IO.StreamReader(C5InvFile)
                 MainForm.C5InventoryRichTextBox.Text = (readInv.ReadToEnd)
+                readInv.Close()
                 ' This is set only when the inventory file existed and was parsed. A missing file
                 ' leaves SharedWrite as it was.
                 SharedWrite = True
@@ -498,6 +499,7 @@ Module LoadC5FilesModule
                 MainForm.C5RawRETabPage.Text = CharacterName(5) & ("-RealEstate.txt ") & CStr(RawREFile.LastWriteTime)
                 Dim readInv As New IO.StreamReader(C5RealEstateFile)
                 MainForm.C5RERichTextBox.Text = (readInv.ReadToEnd)
+                readInv.Close()
             Else 'If Real Estate file doesn't exist
                 ' When the file is missing, only the message and the "(not found)" tab text are
                 ' set, and no rows are added.

@@ -497,6 +497,7 @@ Module LoadC6FilesModule
             ' full text, including header, empty and malformed lines.
             Dim MyStreamReader As New StreamReader(FileLocation)
             MainForm.C6InventoryRichTextBox.Text = MyStreamReader.ReadToEnd
+            MyStreamReader.Close()
             ' This is set only after a file was found and parsed. When the file is missing,
             ' SharedWrite keeps its earlier value, and a later character's shared bank rows can
             ' still be added.
@@ -589,6 +590,7 @@ Module LoadC6FilesModule
             ' written.
             Dim MyStreamReader As New StreamReader(FileLocation)
             MainForm.C6RERichTextBox.Text = MyStreamReader.ReadToEnd
+            MyStreamReader.Close()
         Else
             MainForm.C6RERichTextBox.Text = "The file " & FileLocation & " cannot be found."
 

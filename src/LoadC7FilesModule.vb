@@ -416,6 +416,7 @@ Module LoadC7FilesModule
                 Dim C7ReadInventoryFile As New System.IO.StreamReader(C7InventoryFileLocation)
 
                 MainForm.C7InventoryRichTextBox.Text = C7ReadInventoryFile.ReadToEnd
+                C7ReadInventoryFile.Close()
 
                 ' Set only after a file was found and read, so a missing file leaves shared bank
                 ' lines to be taken from a later file.
@@ -506,6 +507,7 @@ Module LoadC7FilesModule
                 Dim RESR As New System.IO.StreamReader(C7REFileLocation)
 
                 MainForm.C7RERichTextBox.Text = RESR.ReadToEnd
+                RESR.Close()
 
             Else
 

@@ -408,6 +408,7 @@ Module LoadC8FilesModule
                 MainForm.C8RawInventoryTabPage.Text = CharacterName(8) & "-Inventory.txt " & C8SRFileInfo.LastWriteTime
                 Dim C8SRstreamReader As New IO.StreamReader(C8FileName)
                 MainForm.C8InventoryRichTextBox.Text = C8SRstreamReader.ReadToEnd()
+                C8SRstreamReader.Close()
                 ' This is set only after the inventory file has been read, so a missing file
                 ' leaves SharedWrite unchanged.
                 SharedWrite = True
@@ -485,6 +486,7 @@ Module LoadC8FilesModule
                 MainForm.C8RawRETabPage.Text = CharacterName(8) & "-RealEstate.txt " & C8SRFileInfo.LastWriteTime
                 Dim C8SRstreamReader As New IO.StreamReader(C8SRFileName)
                 MainForm.C8RERichTextBox.Text = C8SRstreamReader.ReadToEnd()
+                C8SRstreamReader.Close()
             Else
                 ' When the file is missing, the text box shows the full path looked for and the
                 ' tab title is marked "(not found)". No rows are added.

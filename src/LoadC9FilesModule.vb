@@ -449,6 +449,7 @@ Module LoadC9FilesModule
                 ' The raw tab shows the whole file unchanged, including the header line and any
                 ' lines the parser skipped.
                 MainForm.C9InventoryRichTextBox.Text = MyReader.ReadToEnd
+                MyReader.Close()
                 ' This is set only when the file exists and has been read. A missing file leaves
                 ' SharedWrite as it was.
                 SharedWrite = True
@@ -530,6 +531,7 @@ Module LoadC9FilesModule
 
                 ' Shows the full file text, header included, whatever the parser kept or skipped.
                 MainForm.C9RERichTextBox.Text = MyREReader.ReadToEnd
+                MyREReader.Close()
             Else
                 ' A missing file leaves the Items table unchanged, and the tab title reads "(not
                 ' found)".
