@@ -391,8 +391,8 @@ Module LoadC10FilesModule
                                     MainForm.C10WornDataGridView.Rows.Item(19).Cells(5).Value = fields(1)
                                     MainForm.C10WornDataGridView.Rows.Item(19).Cells(8).Value = fields(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C10WornDataGridView.Rows.Item(19).Cells(13).Value = fields(1)
-                                    MainForm.C10WornDataGridView.Rows.Item(19).Cells(16).Value = fields(2)
+                                    MainForm.C10WornDataGridView.Rows.Item(19).Cells(9).Value = fields(1)
+                                    MainForm.C10WornDataGridView.Rows.Item(19).Cells(12).Value = fields(2)
 
                                 Case "Secondary"
                                     MainForm.C10WornDataGridView.Rows.Item(20).Cells(0).Value = "Secondary"
@@ -402,8 +402,8 @@ Module LoadC10FilesModule
                                     MainForm.C10WornDataGridView.Rows.Item(20).Cells(5).Value = fields(1)
                                     MainForm.C10WornDataGridView.Rows.Item(20).Cells(8).Value = fields(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C10WornDataGridView.Rows.Item(20).Cells(13).Value = fields(1)
-                                    MainForm.C10WornDataGridView.Rows.Item(20).Cells(16).Value = fields(2)
+                                    MainForm.C10WornDataGridView.Rows.Item(20).Cells(9).Value = fields(1)
+                                    MainForm.C10WornDataGridView.Rows.Item(20).Cells(12).Value = fields(2)
 
                                 Case "Range"
                                     MainForm.C10WornDataGridView.Rows.Item(21).Cells(0).Value = "Range"

@@ -452,8 +452,8 @@ Module LoadC11FilesModule
                                 MainForm.C11WornDataGridView.Rows(19).Cells(8).Value = NewString(2)
 
                             Case "Primary-Slot2"
-                                MainForm.C11WornDataGridView.Rows(19).Cells(13).Value = NewString(1)
-                                MainForm.C11WornDataGridView.Rows(19).Cells(16).Value = NewString(2)
+                                MainForm.C11WornDataGridView.Rows(19).Cells(9).Value = NewString(1)
+                                MainForm.C11WornDataGridView.Rows(19).Cells(12).Value = NewString(2)
 
                             Case "Secondary"
                                 MainForm.C11WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
@@ -465,8 +465,8 @@ Module LoadC11FilesModule
                                 MainForm.C11WornDataGridView.Rows(20).Cells(8).Value = NewString(2)
 
                             Case "Secondary-Slot2"
-                                MainForm.C11WornDataGridView.Rows(20).Cells(13).Value = NewString(1)
-                                MainForm.C11WornDataGridView.Rows(20).Cells(16).Value = NewString(2)
+                                MainForm.C11WornDataGridView.Rows(20).Cells(9).Value = NewString(1)
+                                MainForm.C11WornDataGridView.Rows(20).Cells(12).Value = NewString(2)
 
                             Case "Range"
                                 MainForm.C11WornDataGridView.Rows(21).Cells(0).Value = "Range"

@@ -350,8 +350,8 @@ Module LoadC12FilesModule
                                     MainForm.C12WornDataGridView.Rows.Item(19).Cells(5).Value = strFields(1)
                                     MainForm.C12WornDataGridView.Rows.Item(19).Cells(8).Value = strFields(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C12WornDataGridView.Rows.Item(19).Cells(13).Value = strFields(1)
-                                    MainForm.C12WornDataGridView.Rows.Item(19).Cells(16).Value = strFields(2)
+                                    MainForm.C12WornDataGridView.Rows.Item(19).Cells(9).Value = strFields(1)
+                                    MainForm.C12WornDataGridView.Rows.Item(19).Cells(12).Value = strFields(2)
                                 Case "Secondary"
                                     MainForm.C12WornDataGridView.Rows.Item(20).Cells(0).Value = "Secondary"
                                     MainForm.C12WornDataGridView.Rows.Item(20).Cells(1).Value = strFields(1)
@@ -360,8 +360,8 @@ Module LoadC12FilesModule
                                     MainForm.C12WornDataGridView.Rows.Item(20).Cells(5).Value = strFields(1)
                                     MainForm.C12WornDataGridView.Rows.Item(20).Cells(8).Value = strFields(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C12WornDataGridView.Rows.Item(20).Cells(13).Value = strFields(1)
-                                    MainForm.C12WornDataGridView.Rows.Item(20).Cells(16).Value = strFields(2)
+                                    MainForm.C12WornDataGridView.Rows.Item(20).Cells(9).Value = strFields(1)
+                                    MainForm.C12WornDataGridView.Rows.Item(20).Cells(12).Value = strFields(2)
                                 Case "Range"
                                     MainForm.C12WornDataGridView.Rows.Item(21).Cells(0).Value = "Range"
                                     MainForm.C12WornDataGridView.Rows.Item(21).Cells(1).Value = strFields(1)

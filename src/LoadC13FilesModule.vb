@@ -399,10 +399,8 @@ Module LoadC13FilesModule
                                     MainForm.C13WornDataGridView.Rows(19).Cells(5).Value = TheLine(1)
                                     MainForm.C13WornDataGridView.Rows(19).Cells(8).Value = TheLine(2)
                                 Case "Primary-Slot2"
-                                    ' Primary-Slot2 is written to the third augment pair (cells 13
-                                    ' and 16), so cells 9 and 12 stay empty on this row.
-                                    MainForm.C13WornDataGridView.Rows(19).Cells(13).Value = TheLine(1)
-                                    MainForm.C13WornDataGridView.Rows(19).Cells(16).Value = TheLine(2)
+                                    MainForm.C13WornDataGridView.Rows(19).Cells(9).Value = TheLine(1)
+                                    MainForm.C13WornDataGridView.Rows(19).Cells(12).Value = TheLine(2)
 
                                 Case "Secondary"
                                     MainForm.C13WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
@@ -412,9 +410,8 @@ Module LoadC13FilesModule
                                     MainForm.C13WornDataGridView.Rows(20).Cells(5).Value = TheLine(1)
                                     MainForm.C13WornDataGridView.Rows(20).Cells(8).Value = TheLine(2)
                                 Case "Secondary-Slot2"
-                                    ' As with Primary, Slot2 goes to cells 13 and 16.
-                                    MainForm.C13WornDataGridView.Rows(20).Cells(13).Value = TheLine(1)
-                                    MainForm.C13WornDataGridView.Rows(20).Cells(16).Value = TheLine(2)
+                                    MainForm.C13WornDataGridView.Rows(20).Cells(9).Value = TheLine(1)
+                                    MainForm.C13WornDataGridView.Rows(20).Cells(12).Value = TheLine(2)
 
                                 Case "Range"
                                     MainForm.C13WornDataGridView.Rows(21).Cells(0).Value = "Range"

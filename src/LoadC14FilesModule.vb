@@ -362,8 +362,8 @@ Module LoadC14FilesModule
                                     MainForm.C14WornDataGridView.Rows(19).Cells(5).Value() = fieldData(1)
                                     MainForm.C14WornDataGridView.Rows(19).Cells(8).Value() = fieldData(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C14WornDataGridView.Rows(19).Cells(13).Value() = fieldData(1)
-                                    MainForm.C14WornDataGridView.Rows(19).Cells(16).Value() = fieldData(2)
+                                    MainForm.C14WornDataGridView.Rows(19).Cells(9).Value() = fieldData(1)
+                                    MainForm.C14WornDataGridView.Rows(19).Cells(12).Value() = fieldData(2)
                                 Case "Secondary"
                                     MainForm.C14WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C14WornDataGridView.Rows(20).Cells(1).Value() = fieldData(1)
@@ -372,8 +372,8 @@ Module LoadC14FilesModule
                                     MainForm.C14WornDataGridView.Rows(20).Cells(5).Value() = fieldData(1)
                                     MainForm.C14WornDataGridView.Rows(20).Cells(8).Value() = fieldData(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C14WornDataGridView.Rows(20).Cells(13).Value() = fieldData(1)
-                                    MainForm.C14WornDataGridView.Rows(20).Cells(16).Value() = fieldData(2)
+                                    MainForm.C14WornDataGridView.Rows(20).Cells(9).Value() = fieldData(1)
+                                    MainForm.C14WornDataGridView.Rows(20).Cells(12).Value() = fieldData(2)
                                 Case "Range"
                                     MainForm.C14WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C14WornDataGridView.Rows(21).Cells(1).Value() = fieldData(1)

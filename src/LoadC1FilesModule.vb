@@ -383,11 +383,8 @@ Module LoadC1FilesModule
                                     MainForm.C1WornDataGridView.Rows(19).Cells(5).Value = lLineParts(1)
                                     MainForm.C1WornDataGridView.Rows(19).Cells(8).Value = lLineParts(2)
                                 Case "Primary-Slot2"
-                                    ' Primary and Secondary put their second augment in columns
-                                    ' 13/16, not 9/12 as the other locations do. Columns 9 to 12
-                                    ' therefore stay blank on rows 19 and 20.
-                                    MainForm.C1WornDataGridView.Rows(19).Cells(13).Value = lLineParts(1)
-                                    MainForm.C1WornDataGridView.Rows(19).Cells(16).Value = lLineParts(2)
+                                    MainForm.C1WornDataGridView.Rows(19).Cells(9).Value = lLineParts(1)
+                                    MainForm.C1WornDataGridView.Rows(19).Cells(12).Value = lLineParts(2)
                                 Case "Secondary"
                                     MainForm.C1WornDataGridView.Rows(20).Cells(0).Value = ("Secondary")
                                     MainForm.C1WornDataGridView.Rows(20).Cells(1).Value = lLineParts(1)
@@ -396,8 +393,8 @@ Module LoadC1FilesModule
                                     MainForm.C1WornDataGridView.Rows(20).Cells(5).Value = lLineParts(1)
                                     MainForm.C1WornDataGridView.Rows(20).Cells(8).Value = lLineParts(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C1WornDataGridView.Rows(20).Cells(13).Value = lLineParts(1)
-                                    MainForm.C1WornDataGridView.Rows(20).Cells(16).Value = lLineParts(2)
+                                    MainForm.C1WornDataGridView.Rows(20).Cells(9).Value = lLineParts(1)
+                                    MainForm.C1WornDataGridView.Rows(20).Cells(12).Value = lLineParts(2)
 
                                 Case "Range"
                                     MainForm.C1WornDataGridView.Rows(21).Cells(0).Value = ("Range")

@@ -378,10 +378,8 @@ Module LoadC2FilesModule
                                     MainForm.C2WornDataGridView.Rows(19).Cells(5).Value = fields(1)
                                     MainForm.C2WornDataGridView.Rows(19).Cells(8).Value = fields(2)
                                 Case "Primary-Slot2"
-                                    ' Primary and Secondary put their second augment in cells 13
-                                    ' and 16, leaving cells 9 and 12 empty on rows 19 and 20.
-                                    MainForm.C2WornDataGridView.Rows(19).Cells(13).Value = fields(1)
-                                    MainForm.C2WornDataGridView.Rows(19).Cells(16).Value = fields(2)
+                                    MainForm.C2WornDataGridView.Rows(19).Cells(9).Value = fields(1)
+                                    MainForm.C2WornDataGridView.Rows(19).Cells(12).Value = fields(2)
                                 Case "Secondary"
                                     MainForm.C2WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C2WornDataGridView.Rows(20).Cells(1).Value = fields(1)
@@ -390,8 +388,8 @@ Module LoadC2FilesModule
                                     MainForm.C2WornDataGridView.Rows(20).Cells(5).Value = fields(1)
                                     MainForm.C2WornDataGridView.Rows(20).Cells(8).Value = fields(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C2WornDataGridView.Rows(20).Cells(13).Value = fields(1)
-                                    MainForm.C2WornDataGridView.Rows(20).Cells(16).Value = fields(2)
+                                    MainForm.C2WornDataGridView.Rows(20).Cells(9).Value = fields(1)
+                                    MainForm.C2WornDataGridView.Rows(20).Cells(12).Value = fields(2)
                                 Case "Range"
                                     MainForm.C2WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C2WornDataGridView.Rows(21).Cells(1).Value = fields(1)

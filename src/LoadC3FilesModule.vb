@@ -388,8 +388,8 @@ Module LoadC3FilesModule
                                     MainForm.C3WornDataGridView.Rows(19).Cells(5).Value = myAry(1)
                                     MainForm.C3WornDataGridView.Rows(19).Cells(8).Value = myAry(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C3WornDataGridView.Rows(19).Cells(13).Value = myAry(1)
-                                    MainForm.C3WornDataGridView.Rows(19).Cells(16).Value = myAry(2)
+                                    MainForm.C3WornDataGridView.Rows(19).Cells(9).Value = myAry(1)
+                                    MainForm.C3WornDataGridView.Rows(19).Cells(12).Value = myAry(2)
                                 Case "Secondary"
                                     MainForm.C3WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C3WornDataGridView.Rows(20).Cells(1).Value = myAry(1)
@@ -398,8 +398,8 @@ Module LoadC3FilesModule
                                     MainForm.C3WornDataGridView.Rows(20).Cells(5).Value = myAry(1)
                                     MainForm.C3WornDataGridView.Rows(20).Cells(8).Value = myAry(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C3WornDataGridView.Rows(20).Cells(13).Value = myAry(1)
-                                    MainForm.C3WornDataGridView.Rows(20).Cells(16).Value = myAry(2)
+                                    MainForm.C3WornDataGridView.Rows(20).Cells(9).Value = myAry(1)
+                                    MainForm.C3WornDataGridView.Rows(20).Cells(12).Value = myAry(2)
                                 Case "Range"
                                     MainForm.C3WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C3WornDataGridView.Rows(21).Cells(1).Value = myAry(1)

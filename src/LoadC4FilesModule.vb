@@ -348,8 +348,8 @@ Module LoadC4FilesModule
                                     MainForm.C4WornDataGridView.Rows(19).Cells(5).Value = currentRow(1)
                                     MainForm.C4WornDataGridView.Rows(19).Cells(8).Value = currentRow(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C4WornDataGridView.Rows(19).Cells(13).Value = currentRow(1)
-                                    MainForm.C4WornDataGridView.Rows(19).Cells(16).Value = currentRow(2)
+                                    MainForm.C4WornDataGridView.Rows(19).Cells(9).Value = currentRow(1)
+                                    MainForm.C4WornDataGridView.Rows(19).Cells(12).Value = currentRow(2)
                                 Case "Secondary"
                                     MainForm.C4WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C4WornDataGridView.Rows(20).Cells(1).Value = currentRow(1)
@@ -358,8 +358,8 @@ Module LoadC4FilesModule
                                     MainForm.C4WornDataGridView.Rows(20).Cells(5).Value = currentRow(1)
                                     MainForm.C4WornDataGridView.Rows(20).Cells(8).Value = currentRow(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C4WornDataGridView.Rows(20).Cells(13).Value = currentRow(1)
-                                    MainForm.C4WornDataGridView.Rows(20).Cells(16).Value = currentRow(2)
+                                    MainForm.C4WornDataGridView.Rows(20).Cells(9).Value = currentRow(1)
+                                    MainForm.C4WornDataGridView.Rows(20).Cells(12).Value = currentRow(2)
                                 Case "Range"
                                     MainForm.C4WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C4WornDataGridView.Rows(21).Cells(1).Value = currentRow(1)

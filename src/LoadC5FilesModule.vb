@@ -377,11 +377,8 @@ Module LoadC5FilesModule
                                     MainForm.C5WornDataGridView.Rows(19).Cells(5).Value = CurrentRow(1)
                                     MainForm.C5WornDataGridView.Rows(19).Cells(8).Value = CurrentRow(2)
                                 Case "Primary-Slot2"
-                                    ' Primary puts its second slot in the columns 13/16 used
-                                    ' elsewhere for Slot3, leaving 9/12 blank on this row. Any
-                                    ' code that reads the grid back must look there.
-                                    MainForm.C5WornDataGridView.Rows(19).Cells(13).Value = CurrentRow(1)
-                                    MainForm.C5WornDataGridView.Rows(19).Cells(16).Value = CurrentRow(2)
+                                    MainForm.C5WornDataGridView.Rows(19).Cells(9).Value = CurrentRow(1)
+                                    MainForm.C5WornDataGridView.Rows(19).Cells(12).Value = CurrentRow(2)
                                 Case "Secondary"
                                     MainForm.C5WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C5WornDataGridView.Rows(20).Cells(1).Value = CurrentRow(1)
@@ -390,10 +387,8 @@ Module LoadC5FilesModule
                                     MainForm.C5WornDataGridView.Rows(20).Cells(5).Value = CurrentRow(1)
                                     MainForm.C5WornDataGridView.Rows(20).Cells(8).Value = CurrentRow(2)
                                 Case "Secondary-Slot2"
-                                    ' Secondary follows the same layout as Primary. Its second
-                                    ' slot goes to columns 13/16, not 9/12.
-                                    MainForm.C5WornDataGridView.Rows(20).Cells(13).Value = CurrentRow(1)
-                                    MainForm.C5WornDataGridView.Rows(20).Cells(16).Value = CurrentRow(2)
+                                    MainForm.C5WornDataGridView.Rows(20).Cells(9).Value = CurrentRow(1)
+                                    MainForm.C5WornDataGridView.Rows(20).Cells(12).Value = CurrentRow(2)
                                 Case "Range"
                                     MainForm.C5WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C5WornDataGridView.Rows(21).Cells(1).Value = CurrentRow(1)

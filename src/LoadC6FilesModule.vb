@@ -438,10 +438,8 @@ Module LoadC6FilesModule
                                     MainForm.C6WornDataGridView.Rows(19).Cells(8).Value = currentRowX(2)
 
                                 Case "Primary-Slot2"
-                                    ' The Primary and Secondary second augments go to cells 13/16,
-                                    ' not 9/12.
-                                    MainForm.C6WornDataGridView.Rows(19).Cells(13).Value = currentRowX(1)
-                                    MainForm.C6WornDataGridView.Rows(19).Cells(16).Value = currentRowX(2)
+                                    MainForm.C6WornDataGridView.Rows(19).Cells(9).Value = currentRowX(1)
+                                    MainForm.C6WornDataGridView.Rows(19).Cells(12).Value = currentRowX(2)
 
                                 Case "Secondary"
                                     MainForm.C6WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
@@ -453,8 +451,8 @@ Module LoadC6FilesModule
                                     MainForm.C6WornDataGridView.Rows(20).Cells(8).Value = currentRowX(2)
 
                                 Case "Secondary-Slot2"
-                                    MainForm.C6WornDataGridView.Rows(20).Cells(13).Value = currentRowX(1)
-                                    MainForm.C6WornDataGridView.Rows(20).Cells(16).Value = currentRowX(2)
+                                    MainForm.C6WornDataGridView.Rows(20).Cells(9).Value = currentRowX(1)
+                                    MainForm.C6WornDataGridView.Rows(20).Cells(12).Value = currentRowX(2)
 
                                 Case "Range"
                                     MainForm.C6WornDataGridView.Rows(21).Cells(0).Value = "Range"

@@ -370,8 +370,8 @@ Module LoadC7FilesModule
                                     MainForm.C7WornDataGridView.Rows(19).Cells(5).Value = C7currentRow(1)
                                     MainForm.C7WornDataGridView.Rows(19).Cells(8).Value = C7currentRow(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C7WornDataGridView.Rows(19).Cells(13).Value = C7currentRow(1)
-                                    MainForm.C7WornDataGridView.Rows(19).Cells(16).Value = C7currentRow(2)
+                                    MainForm.C7WornDataGridView.Rows(19).Cells(9).Value = C7currentRow(1)
+                                    MainForm.C7WornDataGridView.Rows(19).Cells(12).Value = C7currentRow(2)
                                 Case "Secondary"
                                     MainForm.C7WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C7WornDataGridView.Rows(20).Cells(1).Value = C7currentRow(1)
@@ -380,8 +380,8 @@ Module LoadC7FilesModule
                                     MainForm.C7WornDataGridView.Rows(20).Cells(5).Value = C7currentRow(1)
                                     MainForm.C7WornDataGridView.Rows(20).Cells(8).Value = C7currentRow(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C7WornDataGridView.Rows(20).Cells(13).Value = C7currentRow(1)
-                                    MainForm.C7WornDataGridView.Rows(20).Cells(16).Value = C7currentRow(2)
+                                    MainForm.C7WornDataGridView.Rows(20).Cells(9).Value = C7currentRow(1)
+                                    MainForm.C7WornDataGridView.Rows(20).Cells(12).Value = C7currentRow(2)
                                 Case "Range"
                                     MainForm.C7WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C7WornDataGridView.Rows(21).Cells(1).Value = C7currentRow(1)

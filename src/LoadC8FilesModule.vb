@@ -362,10 +362,8 @@ Module LoadC8FilesModule
                                     MainForm.C8WornDataGridView.Rows(19).Cells(5).Value = currentRow(1)
                                     MainForm.C8WornDataGridView.Rows(19).Cells(8).Value = currentRow(2)
                                 Case "Primary-Slot2"
-                                    ' Primary-Slot2 writes columns 13 and 16, not 9 and 12 as most
-                                    ' Slot2 lines do. Secondary-Slot2 below does the same.
-                                    MainForm.C8WornDataGridView.Rows(19).Cells(13).Value = currentRow(1)
-                                    MainForm.C8WornDataGridView.Rows(19).Cells(16).Value = currentRow(2)
+                                    MainForm.C8WornDataGridView.Rows(19).Cells(9).Value = currentRow(1)
+                                    MainForm.C8WornDataGridView.Rows(19).Cells(12).Value = currentRow(2)
                                 Case "Secondary"
                                     MainForm.C8WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
                                     MainForm.C8WornDataGridView.Rows(20).Cells(1).Value = currentRow(1)
@@ -374,8 +372,8 @@ Module LoadC8FilesModule
                                     MainForm.C8WornDataGridView.Rows(20).Cells(5).Value = currentRow(1)
                                     MainForm.C8WornDataGridView.Rows(20).Cells(8).Value = currentRow(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C8WornDataGridView.Rows(20).Cells(13).Value = currentRow(1)
-                                    MainForm.C8WornDataGridView.Rows(20).Cells(16).Value = currentRow(2)
+                                    MainForm.C8WornDataGridView.Rows(20).Cells(9).Value = currentRow(1)
+                                    MainForm.C8WornDataGridView.Rows(20).Cells(12).Value = currentRow(2)
                                 Case "Range"
                                     MainForm.C8WornDataGridView.Rows(21).Cells(0).Value = "Range"
                                     MainForm.C8WornDataGridView.Rows(21).Cells(1).Value = currentRow(1)

@@ -394,8 +394,8 @@ Module LoadC9FilesModule
                                     MainForm.C9WornDataGridView.Rows(19).Cells(5).Value = Currentline(1)
                                     MainForm.C9WornDataGridView.Rows(19).Cells(8).Value = Currentline(2)
                                 Case "Primary-Slot2"
-                                    MainForm.C9WornDataGridView.Rows(19).Cells(13).Value = Currentline(1)
-                                    MainForm.C9WornDataGridView.Rows(19).Cells(16).Value = Currentline(2)
+                                    MainForm.C9WornDataGridView.Rows(19).Cells(9).Value = Currentline(1)
+                                    MainForm.C9WornDataGridView.Rows(19).Cells(12).Value = Currentline(2)
 
                                 Case "Secondary"
                                     MainForm.C9WornDataGridView.Rows(20).Cells(0).Value = "Secondary"
@@ -405,8 +405,8 @@ Module LoadC9FilesModule
                                     MainForm.C9WornDataGridView.Rows(20).Cells(5).Value = Currentline(1)
                                     MainForm.C9WornDataGridView.Rows(20).Cells(8).Value = Currentline(2)
                                 Case "Secondary-Slot2"
-                                    MainForm.C9WornDataGridView.Rows(20).Cells(13).Value = Currentline(1)
-                                    MainForm.C9WornDataGridView.Rows(20).Cells(16).Value = Currentline(2)
+                                    MainForm.C9WornDataGridView.Rows(20).Cells(9).Value = Currentline(1)
+                                    MainForm.C9WornDataGridView.Rows(20).Cells(12).Value = Currentline(2)
 
                                 Case "Range"
                                     MainForm.C9WornDataGridView.Rows(21).Cells(0).Value = "Range"
