@@ -272,6 +272,9 @@ Module LoadC13FilesModule
                                         MainForm.C13WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C13WornDataGridView.Rows(11).Cells(1).Value = TheLine(1)
                                         MainForm.C13WornDataGridView.Rows(11).Cells(4).Value = TheLine(2)
+                                        FoundWristSlot1Left = True
+                                        FoundWristSlot2Left = True
+                                        FoundWristSlot3Left = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If FoundWristSlot1Left = False Then
@@ -364,6 +367,8 @@ Module LoadC13FilesModule
                                         MainForm.C13WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C13WornDataGridView.Rows(17).Cells(1).Value = TheLine(1)
                                         MainForm.C13WornDataGridView.Rows(17).Cells(4).Value = TheLine(2)
+                                        FoundRingSlot1Left = True
+                                        FoundRingSlot2Left = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If FoundRingSlot1Left = False Then

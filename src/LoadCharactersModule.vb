@@ -371,8 +371,7 @@ Module LoadCharactersModule
                 If BreakNow = True Then
                     ' The General 1 line's own fields are already in the list, so the walk below
                     ' finds its stop marker there. A file with no General 1 field has every line
-                    ' read, and the walk then runs past the last field and throws
-                    ' ArgumentOutOfRangeException.
+                    ' read, and the walk then stops at the last field.
                     Exit For
                 End If
 
@@ -382,7 +381,7 @@ Module LoadCharactersModule
             InvCounts = WordNumber - 1
 
             '   Loop for entire array of column elements.
-            Do While CharacterInventoryStringList(z) <> "General 1"
+            Do While z < CharacterInventoryStringList.Count AndAlso CharacterInventoryStringList(z) <> "General 1"
 
                 'read the text after each text in the Slot ID column
 
@@ -528,7 +527,7 @@ Module LoadCharactersModule
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(26).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count11Name = True
+                            Count13Name = True
                         Else
                             If Count14Name = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(25).Value = CharacterInventoryStringList(z + 1)
@@ -1001,7 +1000,8 @@ Module LoadCharactersModule
 
 
                     ' The first Wrist fills row 10 and the second fills row 11. A third is
-                    ' ignored.
+                    ' ignored. The second also sets every Wrist-SlotN flag, so its augments go to
+                    ' row 11 even when the first wrist had none.
                     Case Is = "Wrist"
                         If Count15Name = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(1).Value = CharacterInventoryStringList(z + 1)
@@ -1018,6 +1018,12 @@ Module LoadCharactersModule
                                     MainForm.WornDataGridView.Rows(11).Cells(2).Value = CharacterInventoryStringList(z + 2)
                                 End If
                                 Count16Name = True
+                                Count17Name = True
+                                Count18Name = True
+                                Count19Name = True
+                                Count20Name = True
+                                Count26Name = True
+                                Count27Name = True
                             End If
                         End If
 
@@ -1357,8 +1363,9 @@ Module LoadCharactersModule
                         End If
 
 
-                    ' The first Fingers fills row 16, and every later one overwrites row 17.
-                    ' Unlike Ear and Wrist, no flag stops a third.
+                    ' The first Fingers fills row 16, and every later one overwrites row 17 and
+                    ' sets every Fingers-SlotN flag, so its augments go to row 17. Unlike Ear and
+                    ' Wrist, no flag stops a third.
                     Case Is = "Fingers"
                         If Count21Name = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(1).Value = CharacterInventoryStringList(z + 1)
@@ -1373,6 +1380,12 @@ Module LoadCharactersModule
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(17).Cells(2).Value = CharacterInventoryStringList(z + 2)
                             End If
+                            Count22Name = True
+                            Count23Name = True
+                            Count24Name = True
+                            Count25Name = True
+                            Count28Name = True
+                            Count29Name = True
                         End If
 
 

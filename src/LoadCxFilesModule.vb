@@ -36,12 +36,16 @@ Module LoadCxFilesModule
         Dim LoadLeftWristSlot2 As Boolean = False
         Dim LoadLeftWristSlot3 As Boolean = False
         Dim LoadLeftWristSlot4 As Boolean = False
+        Dim LoadLeftWristSlot5 As Boolean = False
+        Dim LoadLeftWristSlot6 As Boolean = False
         Dim LoadRightWrist As Boolean = False
         Dim LoadLeftFinger As Boolean = False
         Dim LoadLeftFingerSlot1 As Boolean = False
         Dim LoadLeftFingerSlot2 As Boolean = False
         Dim LoadLeftFingerSlot3 As Boolean = False
         Dim LoadLeftFingerSlot4 As Boolean = False
+        Dim LoadLeftFingerSlot5 As Boolean = False
+        Dim LoadLeftFingerSlot6 As Boolean = False
         ' Clearing first makes the rows added below start at index 0, which the fixed row numbers
         ' rely on. It also leaves the grid empty when the file is missing.
         MainForm.WornDataGridView.Rows.Clear()
@@ -52,6 +56,7 @@ Module LoadCxFilesModule
         strCxFilePath = EQFolderLocation & "\" & CharacterName(CharacterToShow) & "_" & CharacterServer(CharacterToShow) & "-Inventory.txt"
         If File.Exists(strCxFilePath) Then
             Dim objCxFileReader As New StreamReader(strCxFilePath)
+            WornLineParsed = objCxFileReader.ReadToEnd().Replace(vbCrLf, vbTab)
             objCxFileReader.Close()
             ' This adds 23 rows, indices 0 to 22, one per worn slot in the order labelled below.
             ' Every Case branch writes to these fixed row indices, so moving a label means
@@ -96,11 +101,10 @@ Module LoadCxFilesModule
             ' Tokens are scanned one at a time, and each tag takes the next two tokens (i + 1, i +
             ' 2) as the item name and its second field. Because i moves by one, those value tokens
             ' are also matched against the Case list, so a value spelled exactly like a tag is
-            ' handled as a tag. The scan stops at the first token equal to "General 1". If there
-            ' is no such token, i runs past the end and the list throws
-            ' ArgumentOutOfRangeException. A tag in one of the last two positions throws the same
-            ' way.
-            Do While Not WornGeneralList(i) = "General 1"
+            ' handled as a tag. The scan stops at the first token equal to "General 1", or at the
+            ' end of the list when there is none. A tag in one of the last two positions throws
+            ' ArgumentOutOfRangeException.
+            Do While i < WornGeneralList.Count AndAlso Not WornGeneralList(i) = "General 1"
                 Dim strCxFileData As String
                 strCxFileData = WornGeneralList(i)
                 Select Case strCxFileData
@@ -185,7 +189,7 @@ Module LoadCxFilesModule
                         If LoadLeftEarSlot6 = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(25).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(0).Cells(26).Value = WornGeneralList(i + 2)
-                            LoadLeftEarSlot5 = True
+                            LoadLeftEarSlot6 = True
                         Else
                             If Not LoadRightEarSlot6 = True Then
                                 MainForm.WornDataGridView.Rows(3).Cells(25).Value = WornGeneralList(i + 1)
@@ -388,10 +392,16 @@ Module LoadCxFilesModule
                                 MainForm.WornDataGridView.Rows(11).Cells(1).Value = WornGeneralList(i + 1)
                                 MainForm.WornDataGridView.Rows(11).Cells(2).Value = WornGeneralList(i + 2)
                                 LoadRightWrist = True
+                                LoadLeftWristSlot1 = True
+                                LoadLeftWristSlot2 = True
+                                LoadLeftWristSlot3 = True
+                                LoadLeftWristSlot4 = True
+                                LoadLeftWristSlot5 = True
+                                LoadLeftWristSlot6 = True
                             End If
                         End If
-                    ' The Else branch sets no flag, so every Wrist-SlotN entry after the first
-                    ' overwrites the Right Wrist row, and the last one read wins.
+                    ' The Else branch sets no flag, so every Wrist-SlotN entry after the first,
+                    ' or after the Right Wrist entry, overwrites the Right Wrist row.
                     Case "Wrist-Slot1"
                         If LoadLeftWristSlot1 = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(5).Value = WornGeneralList(i + 1)
@@ -429,19 +439,19 @@ Module LoadCxFilesModule
                             MainForm.WornDataGridView.Rows(11).Cells(18).Value = WornGeneralList(i + 2)
                         End If
                     Case "Wrist-Slot5"
-                        If LoadLeftWristSlot4 = False Then
+                        If LoadLeftWristSlot5 = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(21).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(10).Cells(22).Value = WornGeneralList(i + 2)
-                            LoadLeftWristSlot4 = True
+                            LoadLeftWristSlot5 = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(21).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(11).Cells(22).Value = WornGeneralList(i + 2)
                         End If
                     Case "Wrist-Slot6"
-                        If LoadLeftWristSlot4 = False Then
+                        If LoadLeftWristSlot6 = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(25).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(10).Cells(26).Value = WornGeneralList(i + 2)
-                            LoadLeftWristSlot4 = True
+                            LoadLeftWristSlot6 = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(25).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(11).Cells(26).Value = WornGeneralList(i + 2)
@@ -449,12 +459,14 @@ Module LoadCxFilesModule
                     Case "Legs"
                         MainForm.WornDataGridView.Rows(12).Cells(1).Value = WornGeneralList(i + 1)
                         MainForm.WornDataGridView.Rows(12).Cells(2).Value = WornGeneralList(i + 2)
-                        ' Every Wrist-SlotN branch tests one of these four flags, so after Legs
-                        ' all six Wrist-SlotN tags write to the Right Wrist row (11).
+                        ' Every Wrist-SlotN branch tests one of these flags, so after Legs all
+                        ' six Wrist-SlotN tags write to the Right Wrist row (11).
                         LoadLeftWristSlot1 = True
                         LoadLeftWristSlot2 = True
                         LoadLeftWristSlot3 = True
                         LoadLeftWristSlot4 = True
+                        LoadLeftWristSlot5 = True
+                        LoadLeftWristSlot6 = True
                     Case "Legs-Slot1"
                         MainForm.WornDataGridView.Rows(12).Cells(5).Value = WornGeneralList(i + 1)
                         MainForm.WornDataGridView.Rows(12).Cells(6).Value = WornGeneralList(i + 2)
@@ -537,7 +549,8 @@ Module LoadCxFilesModule
                         MainForm.WornDataGridView.Rows(15).Cells(25).Value = WornGeneralList(i + 1)
                         MainForm.WornDataGridView.Rows(15).Cells(26).Value = WornGeneralList(i + 2)
                     ' Only the first Fingers entry reaches Left Finger (16). Each later one
-                    ' overwrites Right Finger (17), so with three or more the last one wins.
+                    ' overwrites Right Finger (17), so with three or more the last one wins, and
+                    ' marks every left slot as taken so its augments go to row 17.
                     Case "Fingers"
                         If LoadLeftFinger = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(1).Value = WornGeneralList(i + 1)
@@ -546,6 +559,12 @@ Module LoadCxFilesModule
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(1).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(17).Cells(2).Value = WornGeneralList(i + 2)
+                            LoadLeftFingerSlot1 = True
+                            LoadLeftFingerSlot2 = True
+                            LoadLeftFingerSlot3 = True
+                            LoadLeftFingerSlot4 = True
+                            LoadLeftFingerSlot5 = True
+                            LoadLeftFingerSlot6 = True
                         End If
                     ' Same overwrite rule as the Fingers item: the first Fingers-SlotN goes to row
                     ' 16, and every later one replaces row 17.
@@ -586,19 +605,19 @@ Module LoadCxFilesModule
                             MainForm.WornDataGridView.Rows(17).Cells(18).Value = WornGeneralList(i + 2)
                         End If
                     Case "Fingers-Slot5"
-                        If LoadLeftFingerSlot4 = False Then
+                        If LoadLeftFingerSlot5 = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(21).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(16).Cells(22).Value = WornGeneralList(i + 2)
-                            LoadLeftFingerSlot4 = True
+                            LoadLeftFingerSlot5 = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(21).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(17).Cells(22).Value = WornGeneralList(i + 2)
                         End If
                     Case "Fingers-Slot6"
-                        If LoadLeftFingerSlot4 = False Then
+                        If LoadLeftFingerSlot6 = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(25).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(16).Cells(26).Value = WornGeneralList(i + 2)
-                            LoadLeftFingerSlot4 = True
+                            LoadLeftFingerSlot6 = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(25).Value = WornGeneralList(i + 1)
                             MainForm.WornDataGridView.Rows(17).Cells(26).Value = WornGeneralList(i + 2)
@@ -606,12 +625,14 @@ Module LoadCxFilesModule
                     Case "Power Source"
                         MainForm.WornDataGridView.Rows(18).Cells(1).Value = WornGeneralList(i + 1)
                         MainForm.WornDataGridView.Rows(18).Cells(2).Value = WornGeneralList(i + 2)
-                        ' Every Fingers-SlotN branch tests one of these four flags, so after Power
+                        ' Every Fingers-SlotN branch tests one of these flags, so after Power
                         ' Source all six Fingers-SlotN tags write to the Right Finger row (17).
                         LoadLeftFingerSlot1 = True
                         LoadLeftFingerSlot2 = True
                         LoadLeftFingerSlot3 = True
                         LoadLeftFingerSlot4 = True
+                        LoadLeftFingerSlot5 = True
+                        LoadLeftFingerSlot6 = True
                     Case "Primary"
                         MainForm.WornDataGridView.Rows(19).Cells(1).Value = WornGeneralList(i + 1)
                         MainForm.WornDataGridView.Rows(19).Cells(2).Value = WornGeneralList(i + 2)
