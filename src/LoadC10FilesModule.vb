@@ -21,8 +21,8 @@ Module LoadC10FilesModule
         Dim LeftHandPopulated As Boolean = False
         Dim RightHandPopulated As Boolean = False
         Dim WristsFilled As Boolean = False
-        ' Augment flags are kept per slot number and apart from the item flag. Placement therefore
-        ' follows the order the lines arrive in, not which wrist the line came from.
+        ' Augment flags are kept per slot number and apart from the item flag. The second Wrist or
+        ' Fingers line sets its augment flags, so augments go to the row of the item they follow.
         Dim WristSlot1Filled As Boolean = False
         Dim WristSlot2Filled As Boolean = False
         Dim WristSlot3Filled As Boolean = False
@@ -252,11 +252,13 @@ Module LoadC10FilesModule
                                         MainForm.C10WornDataGridView.Rows.Item(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C10WornDataGridView.Rows.Item(11).Cells(1).Value = fields(1)
                                         MainForm.C10WornDataGridView.Rows.Item(11).Cells(4).Value = fields(2)
+                                        WristSlot1Filled = True
+                                        WristSlot2Filled = True
+                                        WristSlot3Filled = True
                                     End If
 
-                                ' As with the wrist item, the first Slot1 augment goes to row 10
-                                ' and later ones to row 11. This is independent of which wrist
-                                ' line preceded it.
+                                ' A Slot1 augment goes to row 10 until its flag is set, by the
+                                ' first Slot1 line or by the second Wrist line, then to row 11.
                                 Case "Wrist-Slot1"
                                     If WristSlot1Filled = False Then
                                         MainForm.C10WornDataGridView.Rows.Item(10).Cells(5).Value = fields(1)
@@ -352,10 +354,12 @@ Module LoadC10FilesModule
                                         MainForm.C10WornDataGridView.Rows.Item(17).Cells(0).Value = "Right Finger"
                                         MainForm.C10WornDataGridView.Rows.Item(17).Cells(1).Value = fields(1)
                                         MainForm.C10WornDataGridView.Rows.Item(17).Cells(4).Value = fields(2)
+                                        FingerSlot1Filled = True
+                                        FingerSlot2Filled = True
                                     End If
 
-                                ' The finger augment flags split rows 16 and 17 by arrival order,
-                                ' the same way the wrist augments do.
+                                ' The finger augment flags split rows 16 and 17 the same way the
+                                ' wrist augments do, with the second Fingers line setting them.
                                 Case "Fingers-Slot1"
                                     If FingerSlot1Filled = False Then
                                         MainForm.C10WornDataGridView.Rows.Item(16).Cells(5).Value = fields(1)

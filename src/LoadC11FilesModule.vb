@@ -19,8 +19,8 @@ Module LoadC11FilesModule
         ' IndexOutOfRangeException, which the Try below does not catch.
         Dim NewString() As String
 
-        ' Each flag records only whether the first line of a paired slot has been seen, and each
-        ' is used by exactly one case below. LeftEarMove serves Ear, RightEarMove serves Ear-Slot1
+        ' Each flag records whether the upper row of a paired slot has been filled, and each is
+        ' tested by exactly one case below. LeftEarMove serves Ear, RightEarMove serves Ear-Slot1
         ' and LeftWristMove serves Ear-Slot2. RightWristMove, LeftFingerMove, RightFingerMove and
         ' PotionBeltMove serve Wrist, Wrist-Slot1, Wrist-Slot2 and Wrist-Slot3. BeltMove, BagMove
         ' and MainHandMove serve Fingers, Fingers-Slot1 and Fingers-Slot2. The first line fills
@@ -291,9 +291,8 @@ Module LoadC11FilesModule
                                 MainForm.C11WornDataGridView.Rows(9).Cells(12).Value = NewString(2)
 
                             Case "Wrist"
-                                ' Wrists pair into rows 10 and 11. Unlike ears, no other case sets
-                                ' the wrist augment flags, so the first line of each Wrist-Slot
-                                ' kind always fills row 10.
+                                ' Wrists pair into rows 10 and 11. The second Wrist line also sets
+                                ' the wrist augment flags, so its augments fill row 11.
                                 If RightWristMove = False Then
                                     MainForm.C11WornDataGridView.Rows(10).Cells(0).Value = "Left Wrist"
                                     MainForm.C11WornDataGridView.Rows(10).Cells(1).Value = NewString(1)
@@ -303,6 +302,9 @@ Module LoadC11FilesModule
                                     MainForm.C11WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                     MainForm.C11WornDataGridView.Rows(11).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(11).Cells(4).Value = NewString(2)
+                                    LeftFingerMove = True
+                                    RightFingerMove = True
+                                    PotionBeltMove = True
                                 End If
 
                             Case "Wrist-Slot1"
@@ -413,6 +415,8 @@ Module LoadC11FilesModule
                                     MainForm.C11WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                     MainForm.C11WornDataGridView.Rows(17).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(17).Cells(4).Value = NewString(2)
+                                    BagMove = True
+                                    MainHandMove = True
                                 End If
 
                             Case "Fingers-Slot1"

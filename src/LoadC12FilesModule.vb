@@ -217,10 +217,8 @@ Module LoadC12FilesModule
                                     MainForm.C12WornDataGridView.Rows.Item(9).Cells(12).Value = strFields(2)
                                 Case "Wrist"
                                     ' Wrists follow the same first-then-second rule as ears, rows
-                                    ' 10 and 11. Each augment flag flips on its own first line and
-                                    ' nothing presets it, so a wrist augment lands on row 10 or 11
-                                    ' by its order among lines of the same slot number, not by
-                                    ' which wrist line it follows.
+                                    ' 10 and 11. The second Wrist line also sets the augment flags,
+                                    ' so a wrist augment lands on the row of the wrist it follows.
                                     If booWrist = False Then
                                         MainForm.C12WornDataGridView.Rows.Item(10).Cells(0).Value = "Left Wrist"
                                         MainForm.C12WornDataGridView.Rows.Item(10).Cells(1).Value = strFields(1)
@@ -230,6 +228,9 @@ Module LoadC12FilesModule
                                         MainForm.C12WornDataGridView.Rows.Item(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C12WornDataGridView.Rows.Item(11).Cells(1).Value = strFields(1)
                                         MainForm.C12WornDataGridView.Rows.Item(11).Cells(4).Value = strFields(2)
+                                        booWristSlot1 = True
+                                        booWristSlot2 = True
+                                        booWristSlot3 = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If booWristSlot1 = False Then
@@ -319,6 +320,8 @@ Module LoadC12FilesModule
                                         MainForm.C12WornDataGridView.Rows.Item(17).Cells(0).Value = "Right Finger"
                                         MainForm.C12WornDataGridView.Rows.Item(17).Cells(1).Value = strFields(1)
                                         MainForm.C12WornDataGridView.Rows.Item(17).Cells(4).Value = strFields(2)
+                                        booFingerSlot1 = True
+                                        booFingerSlot2 = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If booFingerSlot1 = False Then

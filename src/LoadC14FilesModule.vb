@@ -244,6 +244,9 @@ Module LoadC14FilesModule
                                         MainForm.C14WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C14WornDataGridView.Rows(11).Cells(1).Value() = fieldData(1)
                                         MainForm.C14WornDataGridView.Rows(11).Cells(4).Value() = fieldData(2)
+                                        LeftWristSlot1 = True
+                                        LeftWristSlot2 = True
+                                        LeftWristSlot3 = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If LeftWristSlot1 = False Then
@@ -331,6 +334,8 @@ Module LoadC14FilesModule
                                         MainForm.C14WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C14WornDataGridView.Rows(17).Cells(1).Value() = fieldData(1)
                                         MainForm.C14WornDataGridView.Rows(17).Cells(4).Value() = fieldData(2)
+                                        LeftFingerSlot1 = True
+                                        LeftFingerSlot2 = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If LeftFingerSlot1 = False Then

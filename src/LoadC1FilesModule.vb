@@ -8,8 +8,8 @@ Module LoadC1FilesModule
         Dim CurrentLine As DataSet1.ItemsRow
         Dim lLineParts() As String
         ' The *Used flags choose left or right for paired slots. The first Ear, Wrist or Fingers
-        ' line, and the first of each of their augment slots, goes to the left row; every later
-        ' one goes to the right row. They are locals, so each call starts again on the left.
+        ' line goes to the left row and every later one to the right row; each augment line goes
+        ' to the row of the item it follows. They are locals, so each call starts again on the left.
         Dim leftEarUsed As Boolean = False
         Dim leftEarSlot1Used As Boolean = False
         Dim leftEarSlot2Used As Boolean = False
@@ -258,6 +258,9 @@ Module LoadC1FilesModule
                                         MainForm.C1WornDataGridView.Rows(11).Cells(0).Value = ("Right Wrist")
                                         MainForm.C1WornDataGridView.Rows(11).Cells(1).Value = lLineParts(1)
                                         MainForm.C1WornDataGridView.Rows(11).Cells(4).Value = lLineParts(2)
+                                        leftWristSlot1Used = True
+                                        leftWristSlot2Used = True
+                                        leftWristSlot3Used = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If (leftWristSlot1Used = False) Then
@@ -351,6 +354,8 @@ Module LoadC1FilesModule
                                         MainForm.C1WornDataGridView.Rows(17).Cells(0).Value = ("Right Finger")
                                         MainForm.C1WornDataGridView.Rows(17).Cells(1).Value = lLineParts(1)
                                         MainForm.C1WornDataGridView.Rows(17).Cells(4).Value = lLineParts(2)
+                                        leftFingerSlot1Used = True
+                                        leftFingerSlot2Used = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If (leftFingerSlot1Used = False) Then

@@ -243,9 +243,9 @@ Module LoadC2FilesModule
                                     MainForm.C2WornDataGridView.Rows(9).Cells(9).Value = fields(1)
                                     MainForm.C2WornDataGridView.Rows(9).Cells(12).Value = fields(2)
                                 Case "Wrist"
-                                    ' Only Wrist lines set these wrist flags. The first Wrist,
-                                    ' Wrist-Slot1, Wrist-Slot2 and Wrist-Slot3 line each go to row
-                                    ' 10, and every later one overwrites row 11.
+                                    ' Only Wrist lines set these wrist flags. The first Wrist line
+                                    ' and its augments fill row 10. The second Wrist line sets all
+                                    ' the augment flags, so it and its augments fill row 11.
                                     If Not WristL Then
                                         MainForm.C2WornDataGridView.Rows(10).Cells(0).Value = "Left Wrist"
                                         MainForm.C2WornDataGridView.Rows(10).Cells(1).Value = fields(1)
@@ -255,6 +255,9 @@ Module LoadC2FilesModule
                                         MainForm.C2WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C2WornDataGridView.Rows(11).Cells(1).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(11).Cells(4).Value = fields(2)
+                                        WristAugL = True
+                                        WristAugR = True
+                                        C2AugC = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If Not WristAugL Then
@@ -345,6 +348,8 @@ Module LoadC2FilesModule
                                         MainForm.C2WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C2WornDataGridView.Rows(17).Cells(1).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(17).Cells(4).Value = fields(2)
+                                        C2RingL = True
+                                        C2RingR = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If Not C2RingL Then

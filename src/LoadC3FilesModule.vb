@@ -7,8 +7,9 @@ Module LoadC3FilesModule
     Sub LoadC3InvFile()
 
         ' Paired slots (ears, wrists, fingers) and their augment slots appear twice in the file.
-        ' The first line of each sets its flag and fills the left row, and every later one fills
-        ' the right row. The flags are local, so each call starts on the left again.
+        ' The first item line fills the left row and every later one the right row; each augment
+        ' line goes to the row of the item it follows. The flags are local, so each call starts on
+        ' the left again.
         Dim bEar As Boolean = False
         Dim bEarSlot1 As Boolean = False
         Dim bEarSlot2 As Boolean = False
@@ -262,6 +263,9 @@ Module LoadC3FilesModule
                                         MainForm.C3WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C3WornDataGridView.Rows(11).Cells(1).Value = myAry(1)
                                         MainForm.C3WornDataGridView.Rows(11).Cells(4).Value = myAry(2)
+                                        bWristSlot1 = True
+                                        bWristSlot2 = True
+                                        bWristSlot3 = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If bWristSlot1 = False Then
@@ -355,6 +359,8 @@ Module LoadC3FilesModule
                                         MainForm.C3WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C3WornDataGridView.Rows(17).Cells(1).Value = myAry(1)
                                         MainForm.C3WornDataGridView.Rows(17).Cells(4).Value = myAry(2)
+                                        bFingersSlot1 = True
+                                        bFingersSlot2 = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If bFingersSlot1 = False Then

@@ -228,6 +228,9 @@ Module LoadC4FilesModule
                                         MainForm.C4WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C4WornDataGridView.Rows(11).Cells(1).Value = currentRow(1)
                                         MainForm.C4WornDataGridView.Rows(11).Cells(4).Value = currentRow(2)
+                                        WristSlot1AlreadySeen = True
+                                        WristSlot2AlreadySeen = True
+                                        WristSlot3AlreadySeen = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If Not WristSlot1AlreadySeen Then
@@ -317,6 +320,8 @@ Module LoadC4FilesModule
                                         MainForm.C4WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C4WornDataGridView.Rows(17).Cells(1).Value = currentRow(1)
                                         MainForm.C4WornDataGridView.Rows(17).Cells(4).Value = currentRow(2)
+                                        RingSlot1AlreadySeen = True
+                                        RingSlot2AlreadySeen = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If Not RingSlot1AlreadySeen Then

@@ -256,6 +256,9 @@ Module LoadC5FilesModule
                                         MainForm.C5WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C5WornDataGridView.Rows(11).Cells(1).Value = CurrentRow(1)
                                         MainForm.C5WornDataGridView.Rows(11).Cells(4).Value = CurrentRow(2)
+                                        C5WristSlot1 = True
+                                        C5WristSlot2 = True
+                                        C5WristSlot3 = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If C5WristSlot1 = 0 Then
@@ -346,6 +349,8 @@ Module LoadC5FilesModule
                                         MainForm.C5WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C5WornDataGridView.Rows(17).Cells(1).Value = CurrentRow(1)
                                         MainForm.C5WornDataGridView.Rows(17).Cells(4).Value = CurrentRow(2)
+                                        C5FingerSlot1 = True
+                                        C5FingerSlot2 = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If C5FingerSlot1 = 0 Then

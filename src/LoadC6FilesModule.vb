@@ -294,6 +294,9 @@ Module LoadC6FilesModule
                                         MainForm.C6WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C6WornDataGridView.Rows(11).Cells(1).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(11).Cells(4).Value = currentRowX(2)
+                                        blnLeftWrist2 = True
+                                        blnLeftWrist3 = True
+                                        blnLeftWrist4 = True
                                     End If
 
                                 Case "Wrist-Slot1"
@@ -401,6 +404,8 @@ Module LoadC6FilesModule
                                         MainForm.C6WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C6WornDataGridView.Rows(17).Cells(1).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(17).Cells(4).Value = currentRowX(2)
+                                        blnLeftFinger2 = True
+                                        blnLeftFinger3 = True
                                     End If
 
                                 Case "Fingers-Slot1"

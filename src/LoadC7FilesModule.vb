@@ -252,6 +252,9 @@ Module LoadC7FilesModule
                                         MainForm.C7WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C7WornDataGridView.Rows(11).Cells(1).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(11).Cells(4).Value = C7currentRow(2)
+                                        R8RightWristLoaded = True
+                                        R8WristSlot2Loaded = True
+                                        R8WristSlot3Loaded = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If R8RightWristLoaded = False Then
@@ -339,6 +342,8 @@ Module LoadC7FilesModule
                                         MainForm.C7WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C7WornDataGridView.Rows(17).Cells(1).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(17).Cells(4).Value = C7currentRow(2)
+                                        R18RightFingerLoaded = True
+                                        R18FingerSlot2Loaded = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If R18RightFingerLoaded = False Then

@@ -241,6 +241,9 @@ Module LoadC8FilesModule
                                         MainForm.C8WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C8WornDataGridView.Rows(11).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(11).Cells(4).Value = currentRow(2)
+                                        MyFoundWS2 = True
+                                        MyFoundWS3 = True
+                                        MyFoundWS4 = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If MyFoundWS2 = False Then
@@ -331,6 +334,8 @@ Module LoadC8FilesModule
                                         MainForm.C8WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C8WornDataGridView.Rows(17).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(17).Cells(4).Value = currentRow(2)
+                                        MyFoundR2 = True
+                                        MyFoundR3 = True
                                     End If
                                 Case "Fingers-Slot1"
                                     If MyFoundR2 = False Then

@@ -252,9 +252,8 @@ Module LoadC9FilesModule
 
                                 Case "Wrist"
                                     ' The first Wrist goes to row 10 (left), and any later one
-                                    ' overwrites row 11 (right). The wrist augment flags work the
-                                    ' same way, but no other slot sets them the way Head sets the
-                                    ' ear flags.
+                                    ' overwrites row 11 (right). The right Wrist also sets the
+                                    ' wrist augment flags, so its augments go to row 11.
                                     If LeftWrist = False Then
                                         MainForm.C9WornDataGridView.Rows(10).Cells(0).Value = "Left Wrist"
                                         MainForm.C9WornDataGridView.Rows(10).Cells(1).Value = Currentline(1)
@@ -264,6 +263,9 @@ Module LoadC9FilesModule
                                         MainForm.C9WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C9WornDataGridView.Rows(11).Cells(1).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(11).Cells(4).Value = Currentline(2)
+                                        LeftWrist2 = True
+                                        RightWrist2 = True
+                                        RightWrist3 = True
                                     End If
                                 Case "Wrist-Slot1"
                                     If LeftWrist2 = False Then
@@ -357,6 +359,8 @@ Module LoadC9FilesModule
                                         MainForm.C9WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C9WornDataGridView.Rows(17).Cells(1).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(17).Cells(4).Value = Currentline(2)
+                                        RightFinger = True
+                                        RightFinger2 = True
                                     End If
 
                                 Case "Fingers-Slot1"
