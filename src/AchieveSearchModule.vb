@@ -19,13 +19,17 @@ Module AchieveSearchModule
         MainForm.AchievementsSearchResultsTextBox.Clear()
         matchedNodes.Clear()
 
-        If String.IsNullOrEmpty(MainForm.AchievementsSearchTextBox.Text) Then
+        If Not String.IsNullOrEmpty(MainForm.AchievementsSearchTextBox.Text) Then
+            For Each node As TreeNode In MainForm.AchTreeViewAdv.Nodes
+                FindRecursive(node)
+            Next
         End If
 
         DialogLoading.LoadingProgressBar.Value = 50
 
         For Each node As TreeNode In matchedNodes
             node.BackColor = Color.Yellow
+            If foundNode Is Nothing Then foundNode = node
             objectCount += 1
             count = count + 1
         Next
@@ -65,11 +69,6 @@ Module AchieveSearchModule
 
         ' Recursively search subnodes
         For Each subNode As TreeNode In treeNode.Nodes
-            ' A matching subnode is added here and again by its own recursive call, so it appears
-            ' twice in matchedNodes.
-            If (LCase(subNode.Text).Contains(searchFor)) Then
-                matchedNodes.Add(subNode)
-            End If
             FindRecursive(subNode)
         Next
     End Sub

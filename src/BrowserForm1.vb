@@ -1,6 +1,9 @@
 Public Class BrowserForm1
 
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
+        ' A page with frames raises this once per frame; only the page itself is handled.
+        If e.Url <> WebBrowser1.Url Then Exit Sub
+
         ' Get the document text
         Dim documentText As String = WebBrowser1.DocumentText
 

@@ -184,6 +184,7 @@ Public Class CharacterForm
     'Allow the user to double click to remove any highlighted character(s).  
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         ListBox1.Items.Remove(ListBox1.SelectedItem)
+        Label_characters.Text = "List of characters " & Format(ListBox1.Items.Count, "##0") & "/14"
     End Sub
 
 End Class

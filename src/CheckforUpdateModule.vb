@@ -29,6 +29,7 @@ Friend Module CheckforUpdateModule
             webfiledata = wc.DownloadString("https://eqir-home.example/eqir/EQIR_Current_Version.txt")
         Catch ex As SystemException
         End Try
+        wc.Dispose()
 
         DialogLoading.LoadingProgressBar.Value = 100
         DialogLoading.Close()

@@ -57,8 +57,8 @@ Module ExportImportSettingsModule
             My.Settings.CharacterNames = New System.Collections.Specialized.StringCollection()
             My.Settings.CharacterServers = New System.Collections.Specialized.StringCollection()
 
-            Array.Clear(CharacterName, 0, 14)
-            Array.Clear(CharacterServer, 0, 14)
+            Array.Clear(CharacterName, 1, 14)
+            Array.Clear(CharacterServer, 1, 14)
 
             TotalNumberOfCharacters = 0
 
@@ -70,8 +70,8 @@ Module ExportImportSettingsModule
             Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(FileReader)
                 MyReader.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
                 MyReader.SetDelimiters(",")
-                ' These start at 0, so after each increment the minus one gives array indexes 0,
-                ' 1, 2 and so on in file order.
+                ' These start at 0, so after each increment they give the slots 1, 2 and so on in
+                ' file order, as the export wrote them.
                 Dim CharName As Integer
                 Dim CharServer As Integer
 
@@ -111,12 +111,12 @@ Module ExportImportSettingsModule
                             End If
                             If charactername_convert_next Then
                                 CharName = CharName + 1
-                                CharacterName(CharName - 1) = currentField
-                                My.Settings.CharacterNames.Add(CharacterName(CharName - 1))
+                                CharacterName(CharName) = currentField
+                                My.Settings.CharacterNames.Add(CharacterName(CharName))
                                 ' Empty names are still added to the collection so later entries
                                 ' keep their positions, but they are not counted. For example, the
                                 ' names "A", "", "B" give a collection of 3 and a total of 2.
-                                If CharacterName(CharName - 1) <> "" Then
+                                If CharacterName(CharName) <> "" Then
                                     TotalNumberOfCharacters = TotalNumberOfCharacters + 1
                                 End If
                                 charactername_convert_next = False
@@ -126,8 +126,8 @@ Module ExportImportSettingsModule
                             End If
                             If characterserver_convert_next Then
                                 CharServer = CharServer + 1
-                                CharacterServer(CharServer - 1) = currentField
-                                My.Settings.CharacterServers.Add(CharacterServer(CharName - 1))
+                                CharacterServer(CharServer) = currentField
+                                My.Settings.CharacterServers.Add(CharacterServer(CharServer))
                                 characterserver_convert_next = False
                             End If
                             If currentField = "CharacterServerName" Then

@@ -14,8 +14,9 @@ Partial Public Class MainForm
         DataGridViewAllItems.DoubleBuffered(True)
 
         ' Upgrade copies user settings saved under a previous application version into the current
-        ' one and reloads them, so it runs before the version string is written.
-        My.Settings.Upgrade()
+        ' one and reloads them. It runs only while the saved version string is not this version's,
+        ' that is on the first start of a new version, and before that string is written.
+        If My.Settings.EQIRVersion <> My.Application.Info.Version.ToString Then My.Settings.Upgrade()
         'Set up version for tracking
         My.Settings.EQIRVersion = My.Application.Info.Version.ToString
 
@@ -513,12 +514,12 @@ Partial Public Class MainForm
             TabControlInventory.SelectedTab = AllItemsTabPage
             DialogLoading.LoadingProgressBar.Value = 90
             ' The grid is scrolled to the top and the selection cleared, so the view starts from
-            ' the first row whatever was shown before.
-            DataGridViewAllItems.FirstDisplayedScrollingRowIndex = 0
-            DataGridViewAllItems.ClearSelection()
-            ' This needs at least one row in the grid. Rows(0) and the scroll reset above it both
-            ' assume that TotalNumberOfCharacters > 0 means there are items to show.
-            DataGridViewAllItems.CurrentCell = Me.DataGridViewAllItems.Rows(0).Cells(0)
+            ' the first row whatever was shown before. The characters' files may hold no items.
+            If DataGridViewAllItems.Rows.Count > 0 Then
+                DataGridViewAllItems.FirstDisplayedScrollingRowIndex = 0
+                DataGridViewAllItems.ClearSelection()
+                DataGridViewAllItems.CurrentCell = Me.DataGridViewAllItems.Rows(0).Cells(0)
+            End If
             DialogLoading.LoadingProgressBar.Value = 100
             ' The loading dialog closes before the filters are reset, so the reset below does not
             ' move the progress bar.

@@ -6,8 +6,8 @@ Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Holds the value for the DoubleBuffered override at the end of the class; its getter and
-    ''' setter read and write only this field.
+    ''' Holds the value for the DoubleBuffered override at the end of the class; its getter reads
+    ''' this field and its setter writes it and the form's own setting.
     ''' </summary>
     Private _DoubleBuffered As Boolean
 
@@ -331,6 +331,7 @@ Partial Public Class MainForm
         End Get
         Set(value As Boolean)
             _DoubleBuffered = value
+            MyBase.DoubleBuffered = value
         End Set
     End Property
 End Class

@@ -25,6 +25,7 @@ Module TestSFTVSearchModule
             ' Keep EndUpdate paired with this call so repainting resumes.
             MainForm.AchTreeViewAdv.BeginUpdate()
             For Each choice As TreeNodeAdv In MainForm.AchTreeViewAdv.Nodes
+                FindSFTVRecursive(choice)
             Next
             MainForm.AchTreeViewAdv.EndUpdate()
         End If
@@ -34,14 +35,14 @@ Module TestSFTVSearchModule
         For Each match As TreeNode In matchedSFTVNodes
             match.BackColor = Color.Yellow 'Paint in yellow because it has matches
             matchCount += 1 'Counts the matches
-            If matchCount = 1 Then lastMatchedNode = MainForm.AchTreeViewAdv.SelectedNode 'Pick the first found item in the results box
+            If matchCount = 1 Then lastMatchedNode = match 'Pick the first found item in the results box
             ' The same path twice in a row is listed once, so totalMatches can be lower than
             ' matchCount; paths A, A, B give three matches but two lines.
-            If selection = MainForm.AchTreeViewAdv.SelectedNode.FullPath Then
+            If selection = match.FullPath Then
                 selection = "" 'Cancel the selection to avoid going on that route
             Else
-                MainForm.AchievementsSearchResultsTextBox.Text += " • " & MainForm.AchTreeViewAdv.SelectedNode.FullPath.Replace("\", " > ") & vbNewLine
-                selection = MainForm.AchTreeViewAdv.SelectedNode.FullPath
+                MainForm.AchievementsSearchResultsTextBox.Text += " • " & match.FullPath.Replace("\", " > ") & vbNewLine
+                selection = match.FullPath
                 totalMatches += 1
             End If
         Next
@@ -76,11 +77,6 @@ Module TestSFTVSearchModule
         End If
 
         For Each childNode As TreeNode In treeNode.Nodes
-            Dim childNodeText As String = LCase(childNode.Text)
-
-            If childNodeText.Contains(currentSearch) Then
-                matchedSFTVNodes.Add(childNode)
-            End If
             FindSFTVRecursive(childNode)
         Next
     End Sub

@@ -61,8 +61,6 @@ Module TreeViewAdvModule
         Dim searchResults As Int32 = 0
         Dim previousWord2 As String
         Dim searchWord2 As String
-        Dim previousWord3 As String
-        Dim previousWord4 As String
         Dim subchildNode1Index As Int32
         Dim subchildNode2Index As Int32
 
@@ -131,6 +129,7 @@ Module TreeViewAdvModule
                     previousWordRoot = searchWordRoot
 
                     childNode1Index = 0
+                    previousWord = "presecondword"
 
                     rootNode2Index = rootNode2Index + 1
                 End If
@@ -163,10 +162,7 @@ Module TreeViewAdvModule
                     MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes(childNode1Index).LeftImageIndices = New Int32() {1}
                     previousWord = searchWord
                     childNode1Index = childNode1Index + 1
-
-                Else
                     ' Lines that repeat the previous child name create no new node.
-                    childNode1Index = childNode1Index + 1
                 End If
 
             Else
@@ -186,20 +182,9 @@ Module TreeViewAdvModule
                 ' single tab ("C\tName") gives "C\tN", so it becomes a direct entry under the
                 ' current child.
                 If prefix & vbTab = prefixShort Then
-                    If previousWord3 <> searchWord Then
-                        ' Restarts the group counter for each new child name, so the first
-                        ' single-tab entry under it is group 0.
-                        subchildNode2Index = -1
-                        previousWord3 = searchWord
-                    End If
-
-                    ' searchWord3 is only set by single-tab lines, so a double-tab line must
-                    ' follow a single-tab line under the same child. Otherwise subchildNode2Index
-                    ' points at a node that does not exist and the Nodes(...) lookup below throws.
-                    If previousWord4 <> searchWord3 Then
-                        previousWord4 = searchWord3
-                        subchildNode2Index = subchildNode2Index + 1
-                    End If
+                    ' The group is the last single-tab entry, so a double-tab line must follow a
+                    ' single-tab line under the same child.
+                    subchildNode2Index = subchildNode1.Index
 
                     Dim Length As Integer
                     Length = Len(AchievementsList(i))
@@ -234,7 +219,7 @@ Module TreeViewAdvModule
                         MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index).Expand()
                         subchildNode3NeedExpand = False
                         If nodeSelected = False Then
-                            MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index).Nodes(0)
+                            MainForm.AchTreeViewAdv.SelectedNode = subchildNode3
                             nodeSelected = True
                         End If
                     End If
@@ -246,6 +231,7 @@ Module TreeViewAdvModule
                     If searchWordRoot <> previousWord2 Then
                         subchildNode1Index = -1
                         previousWord2 = searchWordRoot
+                        searchWord2 = Nothing
                     End If
 
                     If searchWord2 <> searchWord Then
@@ -278,7 +264,7 @@ Module TreeViewAdvModule
                         MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Expand()
                         subchildNode3NeedExpand = False
                         If nodeSelected = False Then
-                            MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index)
+                            MainForm.AchTreeViewAdv.SelectedNode = subchildNode1
                             nodeSelected = True
                         End If
                     End If
@@ -400,13 +386,16 @@ Module TreeViewAdvModule
         'Show the find dialog on the TreeViewAdv control and search for all the match nodes on the treeview.
         findDialog.FindAll("General", Syncfusion.Windows.Forms.Tools.TreeViewSearchOption.MatchWholeText, Syncfusion.Windows.Forms.Tools.TreeViewSearchRange.TreeView)
 
-        MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(1)
-        MainForm.AchTreeViewAdv.SelectedNode.Background = New BrushInfo(Color.Yellow)
+        If MainForm.AchTreeViewAdv.Nodes.Count > 1 Then
+            MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(1)
+            MainForm.AchTreeViewAdv.SelectedNode.Background = New BrushInfo(Color.Yellow)
+        End If
 
         If Not String.IsNullOrEmpty(MainForm.AchievementsSearchTextBox.Text) Then
             MainForm.AchTreeViewAdv.BeginUpdate()
             Dim level2Index As Int32 = 0
             For Each level1Node As TreeNodeAdv In MainForm.AchTreeViewAdv.Nodes
+                FindRecursive(level1Node)
                 Dim subnodes As Integer
                 subnodes = MainForm.AchTreeViewAdv.Nodes(level2Index).Nodes.Count
 
@@ -430,14 +419,13 @@ Module TreeViewAdvModule
         For Each node In matchedNodes
             node.BackColor = System.Drawing.Color.Yellow
             matchCount += 1
+            If firstMatchNode Is Nothing Then firstMatchNode = node
 
-            MessageBox.Show(MainForm.AchTreeViewAdv.SelectedNode.ToString)
-
-            If previousFullPath = MainForm.AchTreeViewAdv.SelectedNode.FullPath Then
+            If previousFullPath = node.FullPath Then
                 previousFullPath = ""
             Else
-                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & MainForm.AchTreeViewAdv.SelectedNode.FullPath.Replace("\", " > ") & vbNewLine
-                previousFullPath = MainForm.AchTreeViewAdv.SelectedNode.FullPath
+                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & node.FullPath.Replace("\", " > ") & vbNewLine
+                previousFullPath = node.FullPath
                 searchResults = searchResults + 1
             End If
 
@@ -476,10 +464,6 @@ Module TreeViewAdvModule
         End If
 
         For Each tn As TreeNode In treeNode.Nodes
-            If LCase(tn.Text).Contains(search_value) Then
-                matchedNodes.Add(tn)
-            End If
-
             FindRecursive(tn)
         Next
     End Sub
@@ -536,10 +520,6 @@ Module TreeViewAdvModule
         End If
 
         For Each tn As TreeNode In treeNode.Nodes
-            If LCase(tn.Text).Contains(search_value) Then
-                matchedNodes.Add(tn)
-            End If
-
             FindRecursiveAdv(tn)
         Next
     End Sub

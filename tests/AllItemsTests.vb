@@ -116,6 +116,17 @@ Public Class AllItemsTests
     End Sub
 
     <Fact>
+    Sub AllItemsOfCharactersWithoutFiles_ShowsAnEmptyGrid()
+        SaveSettings(OutputFolder("noitems", "Carl"), "Carl [Bertox]")
+        Dim form = StartMainForm()
+        form.ButtonAllItems.PerformClick()
+        Assert.Same(form.AllItemsTabPage, form.TabControlInventory.SelectedTab)
+        Assert.Equal("Rows: 0", form.LabelNumberOfRows.Text)
+        Assert.True(form.FilterByCharButton.Visible)
+        Assert.False(Forms.DialogLoading.Visible)
+    End Sub
+
+    <Fact>
     Sub DownKey_OnAllItemsMovesToTheGrid()
         Dim form = ShowAllItems()
         Assert.Same(form.TextBoxSearch, form.ActiveControl)

@@ -12,6 +12,17 @@ Public Class CharacterViewTests
         Return StartMainForm()
     End Function
 
+    ''' <summary>
+    ''' Starts with one character, Dana on Bertox, whose file of the given kind holds the lines
+    ''' ("|" stands for a tab).
+    ''' </summary>
+    Private Function StartDana(kind As String, ParamArray lines() As String) As MainForm
+        Dim folder = OutputFolder("dana", "Dana")
+        File.WriteAllLines(Path.Combine(folder, "Dana_bertox-" & kind & ".txt"), lines.Select(Function(line) line.Replace("|", vbTab)))
+        SaveSettings(folder, "Dana [Bertox]")
+        Return StartMainForm()
+    End Function
+
     Private Function ShowAchievements(form As MainForm) As TreeViewAdv
         form.TabControlCharacter1.SelectedTab = form.AchievementsTabPage
         Return form.AchTreeViewAdv
@@ -64,6 +75,19 @@ Public Class CharacterViewTests
     End Sub
 
     <Fact>
+    Sub WornGrid_PutsTheRightWristAndRingAugmentsOnTheirOwnRow()
+        Dim form = StartDana("Inventory", "Location|Name|ID|Count|Slots", "Wrist|Iron Bracer|1004|1|0", "Wrist|Copper Bracer|1005|1|1",
+                             "Wrist-Slot1|Tiny Gem|2003|1|0", "Fingers|Ring of Ages|1006|1|0", "Fingers|Band of Light|1008|1|1",
+                             "Fingers-Slot1|Small Gem|2004|1|0", "General 1|Backpack|1010|1|8")
+        Dim cell = Function(row As Integer, column As Integer) form.WornDataGridView.Rows(row).Cells(column).Value
+
+        Assert.Equal({"Copper Bracer", "Tiny Gem", "2003"}, {cell(11, 1), cell(11, 5), cell(11, 6)})
+        Assert.Equal({"Band of Light", "Small Gem", "2004"}, {cell(17, 1), cell(17, 5), cell(17, 6)})
+        Assert.Null(cell(10, 5))
+        Assert.Null(cell(16, 5))
+    End Sub
+
+    <Fact>
     Sub CharacterWithoutFiles_ShowsNotFound()
         Dim form = StartBobAndAlice("Carl [Bertox]")
         form.ToolStripButtonCharacter3.PerformClick()
@@ -94,6 +118,31 @@ Public Class CharacterViewTests
         Dim click As New MouseEventArgs(MouseButtons.Left, 1, root.Bounds.X + 5, root.Bounds.Y + 5, 0)
         Raise(tree, "OnMouseClick", click)
         Assert.True(root.Expanded)
+    End Sub
+
+    <Fact>
+    Sub AchievementsTree_PutsEachEntryUnderItsOwnChildAndGroup()
+        Dim form = StartDana("Achievements", "General: Travel", "L|Cross the bridge", "General: Quests", "C|Find the key", "C|Open the door",
+                             "C||Turn the lock", "General: Quests", "I|Leave the room", "General: Lore", "C|Read the book", "C||Read chapter one",
+                             "I||Read chapter two", "Plains: Lore", "C|Tame the horse")
+        Dim tree = ShowAchievements(form)
+        Dim texts = Function(nodes As TreeNodeAdvCollection) nodes.Cast(Of TreeNodeAdv).Select(Function(node) node.Text)
+
+        Assert.Equal({"General", "Plains"}, texts(tree.Nodes))
+        ' A child line seen again adds nothing, and the next child still follows it.
+        Assert.Equal({"Travel", "Quests", "Lore"}, texts(tree.Nodes(0).Nodes))
+        Assert.Equal({"Find the key", "Open the door", "Leave the room"}, texts(tree.Nodes(0).Nodes(1).Nodes))
+        ' A double-tab entry goes under the entry just before it, even when an earlier one has none.
+        Assert.Equal({"Turn the lock"}, texts(tree.Nodes(0).Nodes(1).Nodes(1).Nodes))
+        Assert.Equal({"Read chapter one", "Read chapter two"}, texts(tree.Nodes(0).Nodes(2).Nodes(0).Nodes))
+        ' A new root gets its own first child, whatever the last child of the root before it was.
+        Assert.Equal({"Lore"}, texts(tree.Nodes(1).Nodes))
+        Assert.Equal({"Tame the horse"}, texts(tree.Nodes(1).Nodes(0).Nodes))
+
+        ' The first match is selected, also when it is an entry under a later child.
+        form.AchievementsSearchTextBox.Text = "horse"
+        form.SearchAchievementsButton.PerformClick()
+        Assert.Equal("Tame the horse", tree.SelectedNode.Text)
     End Sub
 
     <Fact>
