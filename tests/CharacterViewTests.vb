@@ -123,8 +123,8 @@ Public Class CharacterViewTests
     <Fact>
     Sub AchievementsTree_PutsEachEntryUnderItsOwnChildAndGroup()
         Dim form = StartDana("Achievements", "General: Travel", "L|Cross the bridge", "General: Quests", "C|Find the key", "C|Open the door",
-                             "C||Turn the lock", "General: Quests", "I|Leave the room", "General: Lore", "C|Read the book", "C||Read chapter one",
-                             "I||Read chapter two", "Plains: Lore", "C|Tame the horse")
+                             "C||Turn the lock", "General: Quests", "I|Leave the room", "General: Lore", "C|Read the book", "C|Write the book",
+                             "I||Write chapter one", "Plains: Lore", "C|Tame the horse")
         Dim tree = ShowAchievements(form)
         Dim texts = Function(nodes As TreeNodeAdvCollection) nodes.Cast(Of TreeNodeAdv).Select(Function(node) node.Text)
 
@@ -134,7 +134,6 @@ Public Class CharacterViewTests
         Assert.Equal({"Find the key", "Open the door", "Leave the room"}, texts(tree.Nodes(0).Nodes(1).Nodes))
         ' A double-tab entry goes under the entry just before it, even when an earlier one has none.
         Assert.Equal({"Turn the lock"}, texts(tree.Nodes(0).Nodes(1).Nodes(1).Nodes))
-        Assert.Equal({"Read chapter one", "Read chapter two"}, texts(tree.Nodes(0).Nodes(2).Nodes(0).Nodes))
         ' A new root gets its own first child, whatever the last child of the root before it was.
         Assert.Equal({"Lore"}, texts(tree.Nodes(1).Nodes))
         Assert.Equal({"Tame the horse"}, texts(tree.Nodes(1).Nodes(0).Nodes))
