@@ -10,6 +10,7 @@ Module AchieveDynModule
         Dim ParentCat As Integer = 0
         Dim SkippedTable As Boolean = False
         AchieveDataTable.Clear()
+        AchieveDataTable.Columns.Clear()
         AchieveDataTable.Columns.Add("PATH", GetType(String))
         AchieveDataTable.Columns.Add("NAME", GetType(String))
         AchieveDataTable.Columns.Add("COMPLETED", GetType(String))
@@ -18,7 +19,6 @@ Module AchieveDynModule
         If System.IO.File.Exists(filePath) Then
             For Each line As String In System.IO.File.ReadAllLines(filePath)
                 If Not String.IsNullOrEmpty(line) Then
-                    MessageBox.Show(line)
                     Dim s As String = line.ToString
                     ' Every non-empty line needs at least three characters, or Substring throws.
                     Prefix3 = s.Substring(0, 2)
@@ -75,11 +75,10 @@ Module AchieveDynModule
     End Sub
 
     Public Sub AchieveDataTableLoad()
-        ' An empty list returns before Clear, so the rows already in the table stay.
+        AchieveDataTable.Clear()
         If AchievementsList.Count = 0 Then ' added this to avoid error when database pre-load
             Exit Sub
         End If
-        AchieveDataTable.Clear()
         Dim Prefix3 As String = ""
         Dim Prefix4 As String = ""
         Dim TabCount As Integer = 0

@@ -6,89 +6,94 @@ Public Module AchieveDynamicModule
             MainForm.AchievementsTreeView.Nodes.Clear()
         Else
             ' The dialog is shown modeless so the load continues, and it is closed once the loop
-            ' finishes.
+            ' finishes or throws.
             DialogLoading.Show()
             DialogLoading.LoadingProgressBar.Value = 10
 
-            AchieveDataTable.Clear()
+            Try
+                AchieveDataTable.Clear()
 
-            ' Clear removes rows but keeps columns. These Add calls throw DuplicateNameException
-            ' if the columns already exist on this table.
-            AchieveDataTable.Columns.Add("ID", GetType(String))
-            AchieveDataTable.Columns.Add("NAME", GetType(String))
-            AchieveDataTable.Columns.Add("PARENT", GetType(String))
-            AchieveDataTable.Columns.Add("LEVEL", GetType(Integer))
+                ' Clear removes rows but keeps columns, so the columns are removed too before
+                ' they are added again.
+                AchieveDataTable.Columns.Clear()
+                AchieveDataTable.Columns.Add("ID", GetType(String))
+                AchieveDataTable.Columns.Add("NAME", GetType(String))
+                AchieveDataTable.Columns.Add("PARENT", GetType(String))
+                AchieveDataTable.Columns.Add("LEVEL", GetType(Integer))
 
-            DialogLoading.LoadingProgressBar.Value = 20
+                DialogLoading.LoadingProgressBar.Value = 20
 
-            'add header names
+                'add header names
 
-            Dim criteria As String = ""
-            Dim achevement As String = ""
-            Dim Index As Integer = 0
-            Dim firstname As String = "firstword"
-            Dim secondname As String = "secondword"
-            Dim prefirstname As String = "prefirstword"
-            Dim presecondname As String = "presecondword"
-            Dim multilevel As Boolean = False
-            Dim counter As Integer = 0
-            Dim select_level As Integer = 0
-            DialogLoading.LoadingProgressBar.Value = 30
-            AchieveDataTable.Rows.Add("this is really Long > and includes stuff", firstname.Trim)
+                Dim criteria As String = ""
+                Dim achevement As String = ""
+                Dim Index As Integer = 0
+                Dim firstname As String = "firstword"
+                Dim secondname As String = "secondword"
+                Dim prefirstname As String = "prefirstword"
+                Dim presecondname As String = "presecondword"
+                Dim multilevel As Boolean = False
+                Dim counter As Integer = 0
+                Dim select_level As Integer = 0
+                DialogLoading.LoadingProgressBar.Value = 30
 
-            For AchieveCounter As Integer = 0 To AchievementsList.Count - 1
+                For AchieveCounter As Integer = 0 To AchievementsList.Count - 1
 
-                ' Each entry must be at least three characters long. Both Substring calls throw
-                ' ArgumentOutOfRangeException on shorter lines.
-                criteria = AchievementsList(AchieveCounter).Substring(0, 2)
-                achevement = AchievementsList(AchieveCounter).Substring(0, 3)
+                    ' Each entry must be at least three characters long. Both Substring calls throw
+                    ' ArgumentOutOfRangeException on shorter lines.
+                    criteria = AchievementsList(AchieveCounter).Substring(0, 2)
+                    achevement = AchievementsList(AchieveCounter).Substring(0, 3)
 
-                If criteria <> "C" & vbTab And criteria <> "I" & vbTab And criteria <> "L" & vbTab Then
-                    Index = AchievementsList(AchieveCounter).IndexOf(":")
-                    firstname = AchievementsList(AchieveCounter).Substring(0, Index)
-                    ' Index + 2 skips the colon and the one character after it. For "General:
-                    ' Advancement", firstname is "General" and secondname is "Advancement".
-                    secondname = AchievementsList(AchieveCounter).Substring(Index + 2)
-                    Index = 0
+                    If criteria <> "C" & vbTab And criteria <> "I" & vbTab And criteria <> "L" & vbTab Then
+                        Index = AchievementsList(AchieveCounter).IndexOf(":")
+                        firstname = AchievementsList(AchieveCounter).Substring(0, Index)
+                        ' Index + 2 skips the colon and the one character after it. For "General:
+                        ' Advancement", firstname is "General" and secondname is "Advancement".
+                        secondname = AchievementsList(AchieveCounter).Substring(Index + 2)
+                        Index = 0
 
-                    ' Only consecutive repeats are suppressed, so the list must be grouped by
-                    ' first name to avoid duplicate header rows.
-                    If firstname <> prefirstname Then
-                        prefirstname = firstname
-                        AchieveDataTable.Rows.Add(firstname.Trim, firstname.Trim)
+                        ' Only consecutive repeats are suppressed, so the list must be grouped by
+                        ' first name to avoid duplicate header rows.
+                        If firstname <> prefirstname Then
+                            prefirstname = firstname
+                            AchieveDataTable.Rows.Add(firstname.Trim, firstname.Trim)
+                        End If
+
+                        If secondname <> presecondname Then
+                            presecondname = secondname
+                            Dim pathname As String = firstname & " > " & secondname
+                            AchieveDataTable.Rows.Add(pathname, secondname.Trim, firstname.Trim)
+                        End If
+
+                    Else
+
+                        If criteria = "C" & vbTab Then
+
+                            select_level = 2
+                        ElseIf criteria = "I" & vbTab Then
+                            select_level = 3
+                        ElseIf criteria = "L" & vbTab Then
+
+                            select_level = 4
+                        End If
+
+                        ' A row is added unless the entry's third character is also a tab. For
+                        ' example, "C" & vbTab & vbTab is skipped.
+                        If criteria & vbTab <> achevement Then
+                            ' Detail rows go under the row of the latest header line, whose ID is
+                            ' firstname & " > " & secondname. Before any header they still hold
+                            ' "firstword" and "secondword".
+                            Dim entry As String = AchievementsList(AchieveCounter).Remove(0, 1).Trim()
+                            AchieveDataTable.Rows.Add(firstname & " > " & secondname & " > " & entry,
+                                                              entry, firstname & " > " & secondname, select_level)
+                            multilevel = False
+                            counter += 1
+                        End If
                     End If
-
-                    If secondname <> presecondname Then
-                        presecondname = secondname
-                        Dim pathname As String = firstname & " > " & secondname
-                        AchieveDataTable.Rows.Add(pathname, secondname.Trim, firstname.Trim)
-                    End If
-
-                Else
-
-                    If criteria = "C" & vbTab Then
-
-                        select_level = 2
-                    ElseIf criteria = "I" & vbTab Then
-                        select_level = 3
-                    ElseIf criteria = "L" & vbTab Then
-
-                        select_level = 4
-                    End If
-
-                    ' A row is added unless the entry's third character is also a tab. For
-                    ' example, "C" & vbTab & vbTab is skipped.
-                    If criteria & vbTab <> achevement Then
-                        ' Detail rows reuse firstname and secondname from the latest header line.
-                        ' Before any header they still hold "firstword" and "secondword".
-                        AchieveDataTable.Rows.Add(firstname.Trim & " > " & criteria,
-                                                          secondname.Trim, criteria.Trim, select_level)
-                        multilevel = False
-                        counter += 1
-                    End If
-                End If
-            Next
-            DialogLoading.Close()
+                Next
+            Finally
+                DialogLoading.Close()
+            End Try
         End If
 
         ' This covers at most 21 rows (indexes 0 to 20). With an empty table the upper bound is -1
@@ -133,7 +138,7 @@ Public Module AchieveDynamicModule
 
 
         Dim query = table.AsEnumerable
-        Dim isroot As Func(Of DataRow, String) = Function(r As DataRow) r.Field(Of String)("ID") <> ""
+        Dim isroot As Func(Of DataRow, String) = Function(r As DataRow) r.Field(Of String)("Type") = ""
 
         Dim getChilds As Func(Of DataRow, IEnumerable(Of DataRow), IEnumerable(Of DataRow)) =
             Function(r As DataRow, s As IEnumerable(Of DataRow)) From c In s Where r("Type").Equals(c("ID"))

@@ -33,270 +33,270 @@ Module TreeViewAdvModule
         DialogLoading.Show()
         DialogLoading.LoadingProgressBar.Value = 10
 
-        MainForm.AchTreeViewAdv.BeginUpdate()
-        MainForm.AchTreeViewAdv.SuspendLayout()
-        MainForm.AchTreeViewAdv.Hide()
-        MainForm.AchTreeViewAdv.Nodes.Clear()
-        ' Result lines are appended with &= during the loop, so the box is emptied first.
-        MainForm.AchievementsSearchResultsTextBox.Text = ""
+        Try
+            MainForm.AchTreeViewAdv.BeginUpdate()
+            MainForm.AchTreeViewAdv.SuspendLayout()
+            MainForm.AchTreeViewAdv.Hide()
+            MainForm.AchTreeViewAdv.Nodes.Clear()
+            ' Result lines are appended with &= during the loop, so the box is emptied first.
+            MainForm.AchievementsSearchResultsTextBox.Text = ""
 
 
-        DialogLoading.LoadingProgressBar.Value = 20
+            DialogLoading.LoadingProgressBar.Value = 20
 
-        Dim searchWordRoot As String = "firstword"
-        Dim searchWord As String = "secondword"
-        Dim previousWordRoot As String = "prefirstword"
-        Dim previousWord As String = "presecondword"
-        Dim searchWord3 As String = "thirdword"
-        Dim extractWord As String
-        Dim rootNode1 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
-        Dim childNode1 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
-        Dim subchildNode1 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
-        Dim subchildNode3 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
-        Dim rootNode1Index As Int32 = -1
-        Dim childNode1Index As Int32 = 0
-        Dim imageIndex As Int32 = 0
-        Dim rootNode2Index As Int32 = -1
-        Dim subchildNode3NeedExpand As Boolean = False
-        Dim searchResults As Int32 = 0
-        Dim previousWord2 As String
-        Dim searchWord2 As String
-        Dim subchildNode1Index As Int32
-        Dim subchildNode2Index As Int32
+            Dim searchWordRoot As String = "firstword"
+            Dim searchWord As String = "secondword"
+            Dim previousWordRoot As String = "prefirstword"
+            Dim previousWord As String = "presecondword"
+            Dim searchWord3 As String = "thirdword"
+            Dim extractWord As String
+            Dim rootNode1 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
+            Dim childNode1 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
+            Dim subchildNode1 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
+            Dim subchildNode3 As New Syncfusion.Windows.Forms.Tools.TreeNodeAdv
+            Dim rootNode1Index As Int32 = -1
+            Dim childNode1Index As Int32 = 0
+            Dim imageIndex As Int32 = 0
+            Dim rootNode2Index As Int32 = -1
+            Dim subchildNode3NeedExpand As Boolean = False
+            Dim searchResults As Int32 = 0
+            Dim previousWord2 As String
+            Dim searchWord2 As String
+            Dim subchildNode1Index As Int32
+            Dim subchildNode2Index As Int32
 
-        ' The image list must be set before the LeftImageIndices below mean anything. Indices up
-        ' to 4 are used, so ImageList1 needs at least five images.
-        MainForm.AchTreeViewAdv.LeftImageList = MainForm.ImageList1
+            ' The image list must be set before the LeftImageIndices below mean anything. Indices up
+            ' to 4 are used, so ImageList1 needs at least five images.
+            MainForm.AchTreeViewAdv.LeftImageList = MainForm.ImageList1
 
-        DialogLoading.LoadingProgressBar.Value = 30
+            DialogLoading.LoadingProgressBar.Value = 30
 
-        For i As Int32 = 0 To AchievementsList.Count - 1
-            ' Every line, root lines included, needs at least three characters, or Substring(0, 3)
-            ' throws.
-            Dim prefix As String = AchievementsList(i).Substring(0, 2)
-            Dim prefixShort As String = AchievementsList(i).Substring(0, 3)
+            For i As Int32 = 0 To AchievementsList.Count - 1
+                ' Every line, root lines included, needs at least three characters, or Substring(0, 3)
+                ' throws.
+                Dim prefix As String = AchievementsList(i).Substring(0, 2)
+                Dim prefixShort As String = AchievementsList(i).Substring(0, 3)
 
-            If prefix <> "C" & vbTab And prefix <> "I" & vbTab And prefix <> "L" & vbTab Then
-                ' Root lines are "Root: Child". With "Zone: Group", pos = 4, Substring(0, 4) =
-                ' "Zone" and Substring(6) = "Group", skipping the colon and the space. A line
-                ' without a colon gives pos = -1 and Substring throws.
-                Dim pos = AchievementsList(i).IndexOf(":")
-                searchWordRoot = AchievementsList(i).Substring(0, pos)
-                searchWord = AchievementsList(i).Substring(pos + 2)
-                pos = 0
+                If prefix <> "C" & vbTab And prefix <> "I" & vbTab And prefix <> "L" & vbTab Then
+                    ' Root lines are "Root: Child". With "Zone: Group", pos = 4, Substring(0, 4) =
+                    ' "Zone" and Substring(6) = "Group", skipping the colon and the space. A line
+                    ' without a colon gives pos = -1 and Substring throws.
+                    Dim pos = AchievementsList(i).IndexOf(":")
+                    searchWordRoot = AchievementsList(i).Substring(0, pos)
+                    searchWord = AchievementsList(i).Substring(pos + 2)
+                    pos = 0
 
-                If searchWordRoot <> previousWordRoot Then
+                    If searchWordRoot <> previousWordRoot Then
 
-                    rootNode1 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv((searchWordRoot.Trim))
+                        rootNode1 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv((searchWordRoot.Trim))
 
-                    If searchTVAdv = True Then
-                        Dim searchAdvResult As Boolean
-                        ' Matching is case-insensitive, because both sides are lowered. An empty
-                        ' search box matches every node, so every node gets highlighted and
-                        ' listed.
-                        searchAdvResult = LCase(searchWordRoot).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
-                        If searchAdvResult = True Then
-                            rootNode1.Background = New BrushInfo(Color.Yellow)
-                            searchResults = searchResults + 1
-                            ' Each matching node adds one line and one to the count, with its path
-                            ' joined by " > ".
-                            MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & vbNewLine
-                            subchildNode3NeedExpand = True
+                        If searchTVAdv = True Then
+                            Dim searchAdvResult As Boolean
+                            ' Matching is case-insensitive, because both sides are lowered. An empty
+                            ' search box matches every node, so every node gets highlighted and
+                            ' listed.
+                            searchAdvResult = LCase(searchWordRoot).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
+                            If searchAdvResult = True Then
+                                rootNode1.Background = New BrushInfo(Color.Yellow)
+                                searchResults = searchResults + 1
+                                ' Each matching node adds one line and one to the count, with its path
+                                ' joined by " > ".
+                                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & vbNewLine
+                                subchildNode3NeedExpand = True
+                            End If
                         End If
+
+                        MainForm.AchTreeViewAdv.Nodes.Add(rootNode1)
+
+                        ' A matching root is selected but not expanded. The flag is cleared right away
+                        ' so it cannot spill over to the next node added.
+                        If subchildNode3NeedExpand = True Then
+                            subchildNode3NeedExpand = False
+                            ' nodeSelected is reset when a search starts, so only the first match
+                            ' becomes SelectedNode. Later matches are highlighted but keep the
+                            ' selection where it is.
+                            If nodeSelected = False Then
+                                MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(rootNode1.Index)
+                                nodeSelected = True
+                            End If
+                        End If
+
+
+                        ' Roots are appended in order to a tree cleared above, so this counter equals
+                        ' the new root's position. rootNode2Index moves with it and always holds the
+                        ' same value.
+                        rootNode1Index = rootNode1Index + 1
+                        MainForm.AchTreeViewAdv.Nodes(rootNode1Index).LeftImageIndices = New Int32() {1}
+                        previousWordRoot = searchWordRoot
+
+                        childNode1Index = 0
+                        previousWord = "presecondword"
+
+                        rootNode2Index = rootNode2Index + 1
                     End If
 
-                    MainForm.AchTreeViewAdv.Nodes.Add(rootNode1)
+                    If searchWord <> previousWord Then
+                        childNode1 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv((searchWord.Trim))
 
-                    ' A matching root is selected but not expanded. The flag is cleared right away
-                    ' so it cannot spill over to the next node added.
-                    If subchildNode3NeedExpand = True Then
-                        subchildNode3NeedExpand = False
-                        ' nodeSelected is reset when a search starts, so only the first match
-                        ' becomes SelectedNode. Later matches are highlighted but keep the
-                        ' selection where it is.
-                        If nodeSelected = False Then
-                            MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(rootNode1.Index)
-                            nodeSelected = True
+                        If searchTVAdv = True Then
+                            Dim searchAdvResult As Boolean
+                            searchAdvResult = LCase(searchWord).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
+                            If searchAdvResult = True Then
+                                childNode1.Background = New BrushInfo(Color.Yellow)
+                                subchildNode3NeedExpand = True
+                                searchResults = searchResults + 1
+                                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & vbNewLine
+                            End If
                         End If
-                    End If
 
+                        MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes.Insert(childNode1Index, childNode1)
 
-                    ' Roots are appended in order to a tree cleared above, so this counter equals
-                    ' the new root's position. rootNode2Index moves with it and always holds the
-                    ' same value.
-                    rootNode1Index = rootNode1Index + 1
-                    MainForm.AchTreeViewAdv.Nodes(rootNode1Index).LeftImageIndices = New Int32() {1}
-                    previousWordRoot = searchWordRoot
-
-                    childNode1Index = 0
-                    previousWord = "presecondword"
-
-                    rootNode2Index = rootNode2Index + 1
-                End If
-
-                If searchWord <> previousWord Then
-                    childNode1 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv((searchWord.Trim))
-
-                    If searchTVAdv = True Then
-                        Dim searchAdvResult As Boolean
-                        searchAdvResult = LCase(searchWord).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
-                        If searchAdvResult = True Then
-                            childNode1.Background = New BrushInfo(Color.Yellow)
-                            subchildNode3NeedExpand = True
-                            searchResults = searchResults + 1
-                            MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & vbNewLine
+                        If subchildNode3NeedExpand = True Then
+                            MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Expand()
+                            subchildNode3NeedExpand = False
+                            If nodeSelected = False Then
+                                MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes(childNode1Index)
+                                nodeSelected = True
+                            End If
                         End If
-                    End If
 
-                    MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes.Insert(childNode1Index, childNode1)
-
-                    If subchildNode3NeedExpand = True Then
-                        MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Expand()
-                        subchildNode3NeedExpand = False
-                        If nodeSelected = False Then
-                            MainForm.AchTreeViewAdv.SelectedNode = MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes(childNode1Index)
-                            nodeSelected = True
-                        End If
-                    End If
-
-                    MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes(childNode1Index).LeftImageIndices = New Int32() {1}
-                    previousWord = searchWord
-                    childNode1Index = childNode1Index + 1
-                    ' Lines that repeat the previous child name create no new node.
-                End If
-
-            Else
-                ' Each of the three entry prefixes gets its own icon. Roots and children always
-                ' use index 1.
-                If prefix = "C" & vbTab Then
-                    imageIndex = 2
-                ElseIf prefix = "I" & vbTab Then
-                    imageIndex = 3
-                ElseIf prefix = "L" & vbTab Then
-                    imageIndex = 4
-                End If
-
-
-                ' A doubled tab ("C\t\tName") gives prefixShort = "C\t\t", which equals prefix &
-                ' vbTab, so the entry goes one level deeper, under the last single-tab entry. A
-                ' single tab ("C\tName") gives "C\tN", so it becomes a direct entry under the
-                ' current child.
-                If prefix & vbTab = prefixShort Then
-                    ' The group is the last single-tab entry, so a double-tab line must follow a
-                    ' single-tab line under the same child.
-                    subchildNode2Index = subchildNode1.Index
-
-                    Dim Length As Integer
-                    Length = Len(AchievementsList(i))
-                    ' Drops the two-character prefix (letter and tab). For "C\tName", Length = 6
-                    ' and Right(..., 4) = "Name".
-                    extractWord = Microsoft.VisualBasic.Right(AchievementsList(i), Length - 2)
-
-                    subchildNode3 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv(extractWord.Trim)
-
-                    If searchTVAdv = True Then
-                        Dim searchAdvResult As Boolean
-                        searchAdvResult = LCase(extractWord).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
-                        If searchAdvResult = True Then
-                            subchildNode3.Background = New BrushInfo(Color.Yellow)
-                            subchildNode3NeedExpand = True
-                            searchResults = searchResults + 1
-                            ' VB Trim strips only spaces, so the tab kept by Right on a
-                            ' doubled-tab line is removed here with Replace. The node text above
-                            ' uses String.Trim, which already drops it.
-                            MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & " > " & searchWord3 & " > " & Replace(Trim(extractWord), Chr(9), "") & vbNewLine
-                        End If
-                    End If
-
-                    subchildNode3.LeftImageIndices = New Int32() {imageIndex}
-                    MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index).Nodes.Add(subchildNode3)
-
-                    If subchildNode3NeedExpand = True Then
-                        ' Every ancestor is expanded so the matched entry is visible and not just
-                        ' highlighted.
-                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Expand()
-                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Expand()
-                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index).Expand()
-                        subchildNode3NeedExpand = False
-                        If nodeSelected = False Then
-                            MainForm.AchTreeViewAdv.SelectedNode = subchildNode3
-                            nodeSelected = True
-                        End If
+                        MainForm.AchTreeViewAdv.Nodes(rootNode1Index).Nodes(childNode1Index).LeftImageIndices = New Int32() {1}
+                        previousWord = searchWord
+                        childNode1Index = childNode1Index + 1
+                        ' Lines that repeat the previous child name create no new node.
                     End If
 
                 Else
-                    ' subchildNode1Index restarts at -1 on each new root and moves up by one per
-                    ' new child name, so the first child is 0. This matches the child positions
-                    ' only while all lines of one child are consecutive.
-                    If searchWordRoot <> previousWord2 Then
-                        subchildNode1Index = -1
-                        previousWord2 = searchWordRoot
-                        searchWord2 = Nothing
+                    ' Each of the three entry prefixes gets its own icon. Roots and children always
+                    ' use index 1.
+                    If prefix = "C" & vbTab Then
+                        imageIndex = 2
+                    ElseIf prefix = "I" & vbTab Then
+                        imageIndex = 3
+                    ElseIf prefix = "L" & vbTab Then
+                        imageIndex = 4
                     End If
 
-                    If searchWord2 <> searchWord Then
-                        searchWord2 = searchWord
-                        subchildNode1Index = subchildNode1Index + 1
-                    End If
 
-                    Dim Length As Integer
-                    Length = Len(AchievementsList(i))
-                    searchWord3 = Microsoft.VisualBasic.Right(AchievementsList(i), Length - 2)
+                    ' A doubled tab ("C\t\tName") gives prefixShort = "C\t\t", which equals prefix &
+                    ' vbTab, so the entry goes one level deeper, under the last single-tab entry. A
+                    ' single tab ("C\tName") gives "C\tN", so it becomes a direct entry under the
+                    ' current child.
+                    If prefix & vbTab = prefixShort Then
+                        ' The group is the last single-tab entry, so a double-tab line must follow a
+                        ' single-tab line under the same child.
+                        subchildNode2Index = subchildNode1.Index
 
-                    subchildNode1 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv((searchWord3))
+                        Dim Length As Integer
+                        Length = Len(AchievementsList(i))
+                        ' Drops the two-character prefix (letter and tab). For "C\tName", Length = 6
+                        ' and Right(..., 4) = "Name".
+                        extractWord = Microsoft.VisualBasic.Right(AchievementsList(i), Length - 2)
 
-                    If searchTVAdv = True Then
-                        Dim searchAdvResult As Boolean
-                        searchAdvResult = LCase(searchWord3).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
-                        If searchAdvResult = True Then
-                            subchildNode1.Background = New BrushInfo(Color.Yellow)
-                            subchildNode3NeedExpand = True
-                            searchResults = searchResults + 1
-                            MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & " > " & searchWord3 & vbNewLine
+                        subchildNode3 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv(extractWord.Trim)
+
+                        If searchTVAdv = True Then
+                            Dim searchAdvResult As Boolean
+                            searchAdvResult = LCase(extractWord).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
+                            If searchAdvResult = True Then
+                                subchildNode3.Background = New BrushInfo(Color.Yellow)
+                                subchildNode3NeedExpand = True
+                                searchResults = searchResults + 1
+                                ' VB Trim strips only spaces, so the tab kept by Right on a
+                                ' doubled-tab line is removed here with Replace. The node text above
+                                ' uses String.Trim, which already drops it.
+                                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & " > " & searchWord3 & " > " & Replace(Trim(extractWord), Chr(9), "") & vbNewLine
+                            End If
                         End If
-                    End If
 
-                    subchildNode1.LeftImageIndices = New Int32() {imageIndex}
-                    MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes.Add(subchildNode1)
+                        subchildNode3.LeftImageIndices = New Int32() {imageIndex}
+                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index).Nodes.Add(subchildNode3)
 
-                    If subchildNode3NeedExpand = True Then
-                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Expand()
-                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Expand()
-                        subchildNode3NeedExpand = False
-                        If nodeSelected = False Then
-                            MainForm.AchTreeViewAdv.SelectedNode = subchildNode1
-                            nodeSelected = True
+                        If subchildNode3NeedExpand = True Then
+                            ' Every ancestor is expanded so the matched entry is visible and not just
+                            ' highlighted.
+                            MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Expand()
+                            MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Expand()
+                            MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes(subchildNode2Index).Expand()
+                            subchildNode3NeedExpand = False
+                            If nodeSelected = False Then
+                                MainForm.AchTreeViewAdv.SelectedNode = subchildNode3
+                                nodeSelected = True
+                            End If
                         End If
-                    End If
 
+                    Else
+                        ' subchildNode1Index restarts at -1 on each new root and moves up by one per
+                        ' new child name, so the first child is 0. This matches the child positions
+                        ' only while all lines of one child are consecutive.
+                        If searchWordRoot <> previousWord2 Then
+                            subchildNode1Index = -1
+                            previousWord2 = searchWordRoot
+                            searchWord2 = Nothing
+                        End If
+
+                        If searchWord2 <> searchWord Then
+                            searchWord2 = searchWord
+                            subchildNode1Index = subchildNode1Index + 1
+                        End If
+
+                        Dim Length As Integer
+                        Length = Len(AchievementsList(i))
+                        searchWord3 = Microsoft.VisualBasic.Right(AchievementsList(i), Length - 2)
+
+                        subchildNode1 = New Syncfusion.Windows.Forms.Tools.TreeNodeAdv((searchWord3))
+
+                        If searchTVAdv = True Then
+                            Dim searchAdvResult As Boolean
+                            searchAdvResult = LCase(searchWord3).Contains(LCase(MainForm.AchievementsSearchTextBox.Text))
+                            If searchAdvResult = True Then
+                                subchildNode1.Background = New BrushInfo(Color.Yellow)
+                                subchildNode3NeedExpand = True
+                                searchResults = searchResults + 1
+                                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & " > " & searchWord3 & vbNewLine
+                            End If
+                        End If
+
+                        subchildNode1.LeftImageIndices = New Int32() {imageIndex}
+                        MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Nodes.Add(subchildNode1)
+
+                        If subchildNode3NeedExpand = True Then
+                            MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Expand()
+                            MainForm.AchTreeViewAdv.Nodes(rootNode2Index).Nodes(subchildNode1Index).Expand()
+                            subchildNode3NeedExpand = False
+                            If nodeSelected = False Then
+                                MainForm.AchTreeViewAdv.SelectedNode = subchildNode1
+                                nodeSelected = True
+                            End If
+                        End If
+
+                    End If
+                End If
+
+
+            Next
+
+            If searchTVAdv = True Then
+                MainForm.AchSearchResultsGroupBox.Text = "Search results (" & searchResults & " matches for '" & MainForm.AchievementsSearchTextBox.Text & "'):"
+
+                ' A positive count means some match ran with nodeSelected reset, so SelectedNode is
+                ' set here. Scrolling to the last root first and then to the selected node leaves the
+                ' selected match in view.
+                If searchResults > 0 Then
+                    MainForm.AchTreeViewAdv.ActiveNode = MainForm.AchTreeViewAdv.Nodes(MainForm.AchTreeViewAdv.Nodes.Count - 1)
+                    MainForm.AchTreeViewAdv.ActiveNode.BringIntoView()
+                    MainForm.AchTreeViewAdv.SelectedNode.BringIntoView()
                 End If
             End If
+        Finally
+            ' Pairs with BeginUpdate, SuspendLayout and Hide above, also when a line throws.
+            MainForm.AchTreeViewAdv.EndUpdate()
+            MainForm.AchTreeViewAdv.ResumeLayout()
+            MainForm.AchTreeViewAdv.Show()
 
-
-        Next
-
-        If searchTVAdv = True Then
-            MainForm.AchSearchResultsGroupBox.Text = "Search results (" & searchResults & " matches for '" & MainForm.AchievementsSearchTextBox.Text & "'):"
-
-            ' A positive count means some match ran with nodeSelected reset, so SelectedNode is
-            ' set here. Scrolling to the last root first and then to the selected node leaves the
-            ' selected match in view.
-            If searchResults > 0 Then
-                MainForm.AchTreeViewAdv.ActiveNode = MainForm.AchTreeViewAdv.Nodes(MainForm.AchTreeViewAdv.Nodes.Count - 1)
-                MainForm.AchTreeViewAdv.ActiveNode.BringIntoView()
-                MainForm.AchTreeViewAdv.SelectedNode.BringIntoView()
-            End If
-        End If
-
-
-        ' Pairs with BeginUpdate, SuspendLayout and Hide above. An exception inside the loop
-        ' leaves the tree hidden and the dialog open.
-        MainForm.AchTreeViewAdv.EndUpdate()
-        MainForm.AchTreeViewAdv.ResumeLayout()
-        MainForm.AchTreeViewAdv.Show()
-
-        ' Closes the dialog shown at the start of this method.
-        DialogLoading.Close()
+            ' Closes the dialog shown at the start of this method.
+            DialogLoading.Close()
+        End Try
 
     End Sub
 
