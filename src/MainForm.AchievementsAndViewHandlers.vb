@@ -11,8 +11,6 @@ Partial Public Class MainForm
     ''' </summary>
     Private _DoubleBuffered As Boolean
 
-    'Required by the Windows Form Designer
-
     ''' <summary>
     ''' Returns the fourteen character buttons, All Items and Collect to their unselected look, then
     ''' marks no character's achievements as loaded.
@@ -128,8 +126,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub AchievementsSearchTextBox_KeyDown(sender As Object, e As KeyEventArgs) Handles AchievementsSearchTextBox.KeyDown
-        ' 13 is Keys.Enter.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             PublicDimModule.searchTVAdv = True
             TreeViewAdvModule.LoadTreeViewSFAchievements()
         End If

@@ -521,8 +521,6 @@ Partial Public Class MainForm
                 DataGridViewAllItems.CurrentCell = Me.DataGridViewAllItems.Rows(0).Cells(0)
             End If
             DialogLoading.LoadingProgressBar.Value = 100
-            ' The loading dialog closes before the filters are reset, so the reset below does not
-            ' move the progress bar.
             DialogLoading.Close()
 
             'Add Search by Character Button

@@ -71,7 +71,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' The class carries the DesignerGenerated attribute, so this constructor must keep calling
-    ''' InitializeComponent; without that call every control field below stays Nothing and the first
+    ''' InitializeComponent; without that call every control field stays Nothing and the first
     ''' handler that touches one throws.
     ''' </summary>
     Public Sub New()
