@@ -1,8 +1,8 @@
 Module AchieveDynModule
     Public Sub LoadDataTable()
+        Dim Prefix2 As String = ""
         Dim Prefix3 As String = ""
-        Dim Prefix4 As String = ""
-        Dim TabCount As Integer = 0
+        Dim ColonIndex As Integer = 0
         Dim firstword As String = "firstword"
         Dim secondword As String = "secondword"
         Dim prefirstword As String = "prefirstword"
@@ -19,18 +19,17 @@ Module AchieveDynModule
         If System.IO.File.Exists(filePath) Then
             For Each line As String In System.IO.File.ReadAllLines(filePath)
                 If Not String.IsNullOrEmpty(line) Then
-                    Dim s As String = line.ToString
                     ' Every non-empty line needs at least three characters, or Substring throws.
-                    Prefix3 = s.Substring(0, 2)
-                    Prefix4 = s.Substring(0, 3)
-                    If Not Prefix3 = "C" & vbTab And Not Prefix3 = "I" & vbTab And Not Prefix3 = "L" & vbTab Then
-                        TabCount = line.IndexOf(":")
-                        firstword = line.Substring(0, TabCount)
-                        ' TabCount + 2 skips the colon and the space after it, e.g. "Hunter:
+                    Prefix2 = line.Substring(0, 2)
+                    Prefix3 = line.Substring(0, 3)
+                    If Not Prefix2 = "C" & vbTab And Not Prefix2 = "I" & vbTab And Not Prefix2 = "L" & vbTab Then
+                        ColonIndex = line.IndexOf(":")
+                        firstword = line.Substring(0, ColonIndex)
+                        ' ColonIndex + 2 skips the colon and the space after it, e.g. "Hunter:
                         ' Karnor" gives "Hunter" and "Karnor". A header without a colon makes
                         ' IndexOf return -1, and Substring throws.
-                        secondword = line.Substring(TabCount + 2)
-                        TabCount = 0
+                        secondword = line.Substring(ColonIndex + 2)
+                        ColonIndex = 0
                         ' A row is added only when the value changes, so each category and
                         ' subcategory must appear in one consecutive run.
                         If Not firstword = prefirstword Then
@@ -42,16 +41,16 @@ Module AchieveDynModule
                             presecondword = secondword
                         End If
                     Else
-                        If Prefix3 = "C" & vbTab Then
+                        If Prefix2 = "C" & vbTab Then
                             ParentCat = 2
-                        ElseIf Prefix3 = "I" & vbTab Then
+                        ElseIf Prefix2 = "I" & vbTab Then
                             ParentCat = 3
-                        ElseIf Prefix3 = "L" & vbTab Then
+                        ElseIf Prefix2 = "L" & vbTab Then
                             ParentCat = 4
                         End If
                         ' A tab as the third character marks a line nested under the previous
                         ' achievement; this routine adds no row for it.
-                        If Prefix3 & vbTab = Prefix4 Then
+                        If Prefix2 & vbTab = Prefix3 Then
                             If Not SkippedTable Then
                             End If
                         Else
@@ -79,9 +78,9 @@ Module AchieveDynModule
         If AchievementsList.Count = 0 Then ' added this to avoid error when database pre-load
             Exit Sub
         End If
+        Dim Prefix2 As String = ""
         Dim Prefix3 As String = ""
-        Dim Prefix4 As String = ""
-        Dim TabCount As Integer = 0
+        Dim ColonIndex As Integer = 0
         Dim firstword As String = "firstword"
         Dim secondword As String = "secondword"
         Dim prefirstword As String = "prefirstword"
@@ -91,13 +90,13 @@ Module AchieveDynModule
         Dim Count As Integer = 0
         Dim ParentCat As Integer = 0
         For Counter As Integer = 0 To AchievementsList.Count - 1 Step 1
-            Prefix3 = AchievementsList(Counter).Substring(0, 2)
-            Prefix4 = AchievementsList(Counter).Substring(0, 3)
-            If Not Prefix3 = "C" & vbTab And Not Prefix3 = "I" & vbTab And Not Prefix3 = "L" & vbTab Then
-                TabCount = AchievementsList(Counter).IndexOf(":")
-                firstword = AchievementsList(Counter).Substring(0, TabCount)
-                secondword = AchievementsList(Counter).Substring(TabCount + 2)
-                TabCount = 0
+            Prefix2 = AchievementsList(Counter).Substring(0, 2)
+            Prefix3 = AchievementsList(Counter).Substring(0, 3)
+            If Not Prefix2 = "C" & vbTab And Not Prefix2 = "I" & vbTab And Not Prefix2 = "L" & vbTab Then
+                ColonIndex = AchievementsList(Counter).IndexOf(":")
+                firstword = AchievementsList(Counter).Substring(0, ColonIndex)
+                secondword = AchievementsList(Counter).Substring(ColonIndex + 2)
+                ColonIndex = 0
                 If Not firstword = prefirstword Then
                     AchieveDataTable.Rows.Add(firstword.Trim(), firstword.Trim())
                     prefirstword = firstword
@@ -107,16 +106,16 @@ Module AchieveDynModule
                     presecondword = secondword
                 End If
             Else
-                If Prefix3 = "C" & vbTab Then
+                If Prefix2 = "C" & vbTab Then
                     ParentCat = 2
-                ElseIf Prefix3 = "I" & vbTab Then
+                ElseIf Prefix2 = "I" & vbTab Then
                     ParentCat = 3
-                ElseIf Prefix3 = "L" & vbTab Then
+                ElseIf Prefix2 = "L" & vbTab Then
                     ParentCat = 4
                 End If
                 ' A tab as the third character marks a line nested under the last achievement, so
                 ' its path gets thirdword as a fourth level.
-                If Prefix3 & vbTab = Prefix4 Then
+                If Prefix2 & vbTab = Prefix3 Then
                     If Not SkippedTable Then
                         AchieveDataTable.Rows.Add(firstword.Trim & " > " & secondword & " > " & thirdword & " > " & AchievementsList(Counter).Remove(0, 1).Trim(), AchievementsList(Counter).Remove(0, 1).Trim(), ParentCat)
                     End If

@@ -273,7 +273,7 @@ Public Module AchieveDynamicModule
         ' FullPath joins levels with the TreeView PathSeparator (a backslash by default), so this
         ' count is the selected node's depth. Node text containing a backslash throws the count
         ' off.
-        switch = (From c As Char In MainForm.AchievementsTreeView.SelectedNode.FullPath.ToString Where c = "\"c).Count 'counts number of backslashes in string
+        switch = (From c As Char In MainForm.AchievementsTreeView.SelectedNode.FullPath Where c = "\"c).Count 'counts number of backslashes in string
 
         Select Case switch
             Case 0
@@ -305,11 +305,11 @@ Public Module AchieveDynamicModule
                 Next
 
             Case 1
-                NodePathWords(MainForm.AchievementsTreeView.SelectedNode.FullPath.ToString)
+                NodePathWords(MainForm.AchievementsTreeView.SelectedNode.FullPath)
                 For index = 0 To AchieveDataTable.Rows.Count - 1
                     AchieveDataTableWords(AchieveDataTable.Rows.Item(index)("PATH").ToString)
                     If NodeFirstWord = AchPathFirstWord And NodeSecondWord = AchPathSecondWord And AchPathThirdWord <> "" Then
-                        ' The third argument is the image index into the tree's ImageList.
+                        ' The third argument, an Object holding the COMPLETED text, binds at run time to the image key.
                         parentNode.Nodes.Add(NodeFirstWord & " > " & NodeSecondWord & " > " & AchPathThirdWord, AchPathThirdWord & " test",
                                              AchieveDataTable.Rows.Item(index)("COMPLETED"))
                     End If

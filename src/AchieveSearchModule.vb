@@ -56,14 +56,14 @@ Module AchieveSearchModule
     ''' reset to white before it is tested.
     ''' </summary>
     Public Sub FindRecursive(treeNode As TreeNode)
-        Dim searchTerm As String
+        Dim nodeText As String
         treeNode.BackColor = Color.White
 
-        searchTerm = LCase(treeNode.Text)
+        nodeText = LCase(treeNode.Text)
         Dim searchFor As String = LCase(MainForm.AchievementsSearchTextBox.Text)
 
         ' Check if the search term matches the node text
-        If (searchTerm.Contains(searchFor)) Then
+        If (nodeText.Contains(searchFor)) Then
             matchedNodes.Add(treeNode)
         End If
 

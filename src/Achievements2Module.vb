@@ -67,7 +67,7 @@ Module Achievements2Module
     Public Sub LoadCharactersAchievementsFiles()
 
         Dim SourceFileReadString As String
-        Dim sourceFifoReadString As FileInfo
+        Dim SourceFileInfo As FileInfo
         Dim CharacterNumber As Integer
 
         For CharacterNumber = 1 To TotalNumberOfCharacters
@@ -76,10 +76,8 @@ Module Achievements2Module
             ' this finds the same file as AchievementsModule.
             SourceFileReadString = EQFolderLocation & "\" & CharacterName(CharacterNumber) & "_" & LCase(CharacterServer(CharacterNumber) & "-Achievements.txt")
             If IO.File.Exists(SourceFileReadString) Then
-                sourceFifoReadString = My.Computer.FileSystem.GetFileInfo(SourceFileReadString)
-                ' The time is stored before the Select, so a character numbered above 14 gets a
-                ' time but no lines.
-                CharacterAchievementsFileLastWriteTime(CharacterNumber) = sourceFifoReadString.LastWriteTime
+                SourceFileInfo = My.Computer.FileSystem.GetFileInfo(SourceFileReadString)
+                CharacterAchievementsFileLastWriteTime(CharacterNumber) = SourceFileInfo.LastWriteTime
 
                 Select Case CharacterNumber
                     Case 1

@@ -7,14 +7,14 @@ Module AchievementsModule
     ''' </summary>
     Public Sub LoadAchievementsRawTextBox()
         Dim SourceFileReadString As String
-        Dim sourceFifoReadString As FileInfo
+        Dim SourceFileInfo As FileInfo
 
         SourceFileReadString = EQFolderLocation & "\" & CharacterName(CharacterToShow) & "_" & LCase(CharacterServer(CharacterToShow)) & "-Achievements.txt"
         If IO.File.Exists(SourceFileReadString) Then
-            sourceFifoReadString = My.Computer.FileSystem.GetFileInfo(SourceFileReadString)
+            SourceFileInfo = My.Computer.FileSystem.GetFileInfo(SourceFileReadString)
 
             MainForm.RawAchTabPage.Text = CharacterName(CharacterToShow) & "_" & LCase(CharacterServer(CharacterToShow)) & "-Achievements.txt " &
-                sourceFifoReadString.LastWriteTime
+                SourceFileInfo.LastWriteTime
             AchievementsList.Clear()
             AchievementsList.AddRange(IO.File.ReadAllLines(SourceFileReadString))
 

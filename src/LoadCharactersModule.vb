@@ -7,8 +7,7 @@ Module LoadCharactersModule
 
     ''' <summary>
     ''' Reads the inventory file of each character from 1 to TotalNumberOfCharacters into that
-    ''' character's list and records its last write time. Only indices 1 to 14 have a list; a higher
-    ''' index records its time but keeps no lines.
+    ''' character's list and records its last write time. Only indices 1 to 14 have a list.
     ''' </summary>
     Public Sub LoadCharactersInventoryFiles()
 

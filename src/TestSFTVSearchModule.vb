@@ -10,7 +10,7 @@ Module TestSFTVSearchModule
         'Searches the TreeView
         Dim matchCount As Integer = 0
         Dim selection As String = ""
-        Dim lastMatchedNode As New TreeNodeAdv
+        Dim firstMatchedNode As New TreeNodeAdv
         Dim totalMatches As Integer = 0
 
         DialogLoading.Text = "Searching..."
@@ -35,7 +35,7 @@ Module TestSFTVSearchModule
         For Each match As TreeNode In matchedSFTVNodes
             match.BackColor = Color.Yellow 'Paint in yellow because it has matches
             matchCount += 1 'Counts the matches
-            If matchCount = 1 Then lastMatchedNode = match 'Pick the first found item in the results box
+            If matchCount = 1 Then firstMatchedNode = match 'Pick the first found item in the results box
             ' The same path twice in a row is listed once, so totalMatches can be lower than
             ' matchCount; paths A, A, B give three matches but two lines.
             If selection = match.FullPath Then
@@ -52,7 +52,7 @@ Module TestSFTVSearchModule
         If matchCount = 0 Then
             MainForm.AchievementsSearchResultsTextBox.Text = "No match found for: " & MainForm.AchievementsSearchTextBox.Text
         Else
-            Dim parentNode = lastMatchedNode.Parent
+            Dim parentNode = firstMatchedNode.Parent
         End If
 
         ' Counts listed lines, not matched entries.

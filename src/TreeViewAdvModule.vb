@@ -75,7 +75,7 @@ Module TreeViewAdvModule
                 ' Every line, root lines included, needs at least three characters, or Substring(0, 3)
                 ' throws.
                 Dim prefix As String = AchievementsList(i).Substring(0, 2)
-                Dim prefixShort As String = AchievementsList(i).Substring(0, 3)
+                Dim prefixLong As String = AchievementsList(i).Substring(0, 3)
 
                 If prefix <> "C" & vbTab And prefix <> "I" & vbTab And prefix <> "L" & vbTab Then
                     ' Root lines are "Root: Child". With "Zone: Group", pos = 4, Substring(0, 4) =
@@ -178,11 +178,11 @@ Module TreeViewAdvModule
                     End If
 
 
-                    ' A doubled tab ("C\t\tName") gives prefixShort = "C\t\t", which equals prefix &
+                    ' A doubled tab ("C\t\tName") gives prefixLong = "C\t\t", which equals prefix &
                     ' vbTab, so the entry goes one level deeper, under the last single-tab entry. A
                     ' single tab ("C\tName") gives "C\tN", so it becomes a direct entry under the
                     ' current child.
-                    If prefix & vbTab = prefixShort Then
+                    If prefix & vbTab = prefixLong Then
                         ' The group is the last single-tab entry, so a double-tab line must follow a
                         ' single-tab line under the same child.
                         subchildNode2Index = subchildNode1.Index
