@@ -15,8 +15,8 @@ Public Class BrowserForm1
 
         If startIndex <> -1 Then
             ' Link found, extract the URL
-            Dim endIfndex As Integer = documentText.IndexOf("""", startIndex) - startIndex
-            Dim linkUrl As String = documentText.Substring(startIndex, endIfndex)
+            Dim linkLength As Integer = documentText.IndexOf("""", startIndex) - startIndex
+            Dim linkUrl As String = documentText.Substring(startIndex, linkLength)
 
             ' Start the browser
             System.Diagnostics.Process.Start(linkUrl)

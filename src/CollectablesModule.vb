@@ -6,8 +6,7 @@ Module CollectablesModule
 
         Dim lnCount As Integer
 
-        Dim Collectstring = collectablesText
-        Dim sr As New StringReader(Collectstring)
+        Dim sr As New StringReader(collectablesText)
         Dim sb As New StringBuilder
         ' ReadLine returns Nothing after the last line, so empty text gives a count of zero.
         Dim s = sr.ReadLine()

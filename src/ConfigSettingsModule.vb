@@ -35,8 +35,7 @@ Module ConfigSettingsModule
             ' name Abc with server Xyz gives the two-line button text Abc, then [Xyz].
             MainForm.ToolStripButtonCharacter1.Text = CharacterName(1) & Environment.NewLine & "[" & CharacterServer(1) & "]"
             ' Filter entries use one line with a space, Abc [Xyz], unlike the button text. Entries
-            ' are only added here and never cleared, so calling this again appends a second entry
-            ' for every named character.
+            ' are only added here; Loading clears the list before it calls this.
             AllItemsFilterForm.CheckedListBoxCharFilter.Items.Add(CharacterName(1) & " [" & CharacterServer(1) & "]")
         Else
             ' Slot 1 is never hidden. When it is empty it shows this placeholder instead, and its

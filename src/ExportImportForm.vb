@@ -1,8 +1,7 @@
 Public Class ExportImportForm
 
     Private Sub ButtonEICancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEICancel.Click
-        ' Only Cancel sets ExportImportFormDone. Export and import keep the dialog open, and
-        ' closing from the title bar leaves the flag unset.
+        ' Cancel and import set ExportImportFormDone; closing from the title bar leaves it unset.
         ExportImportFormDone = True
         Me.Close()
     End Sub

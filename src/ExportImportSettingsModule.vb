@@ -10,7 +10,7 @@ Module ExportImportSettingsModule
 
     Public Sub ExportSettings()
         Dim saveexportfiledialog As New SaveFileDialog
-        Dim property_btn As System.Configuration.SettingsPropertyValue
+        Dim settingValue As System.Configuration.SettingsPropertyValue
         With saveexportfiledialog
             .DefaultExt = ".txt"
             .Filter = "User Settings (*txt)|*txt"
@@ -19,12 +19,12 @@ Module ExportImportSettingsModule
         If saveexportfiledialog.ShowDialog() = DialogResult.OK Then
             Using settingwriter As StreamWriter = New StreamWriter(saveexportfiledialog.FileName)
 
-                For Each property_btn In My.Settings.PropertyValues
+                For Each settingValue In My.Settings.PropertyValues
                     ' The two collections are skipped here because the loop below writes them from
                     ' the arrays, one line per character.
-                    If property_btn.Name <> "CharacterServers" And
-                        property_btn.Name <> "CharacterNames" Then
-                        settingwriter.WriteLine(property_btn.Name + "," + property_btn.PropertyValue.ToString())
+                    If settingValue.Name <> "CharacterServers" And
+                        settingValue.Name <> "CharacterNames" Then
+                        settingwriter.WriteLine(settingValue.Name + "," + settingValue.PropertyValue.ToString())
                     End If
                 Next
                 ' All 14 slots are written, empty ones too, giving 28 lines: a CharacterName line
@@ -72,8 +72,8 @@ Module ExportImportSettingsModule
                 MyReader.SetDelimiters(",")
                 ' These start at 0, so after each increment they give the slots 1, 2 and so on in
                 ' file order, as the export wrote them.
-                Dim CharName As Integer
-                Dim CharServer As Integer
+                Dim CharNameIndex As Integer
+                Dim CharServerIndex As Integer
 
                 Dim currentRow As String()
                 'Loop through all fields in the file. 
@@ -110,13 +110,13 @@ Module ExportImportSettingsModule
                                 showsetuphelp_convert_next = True
                             End If
                             If charactername_convert_next Then
-                                CharName = CharName + 1
-                                CharacterName(CharName) = currentField
-                                My.Settings.CharacterNames.Add(CharacterName(CharName))
+                                CharNameIndex = CharNameIndex + 1
+                                CharacterName(CharNameIndex) = currentField
+                                My.Settings.CharacterNames.Add(CharacterName(CharNameIndex))
                                 ' Empty names are still added to the collection so later entries
                                 ' keep their positions, but they are not counted. For example, the
                                 ' names "A", "", "B" give a collection of 3 and a total of 2.
-                                If CharacterName(CharName) <> "" Then
+                                If CharacterName(CharNameIndex) <> "" Then
                                     TotalNumberOfCharacters = TotalNumberOfCharacters + 1
                                 End If
                                 charactername_convert_next = False
@@ -125,9 +125,9 @@ Module ExportImportSettingsModule
                                 charactername_convert_next = True
                             End If
                             If characterserver_convert_next Then
-                                CharServer = CharServer + 1
-                                CharacterServer(CharServer) = currentField
-                                My.Settings.CharacterServers.Add(CharacterServer(CharServer))
+                                CharServerIndex = CharServerIndex + 1
+                                CharacterServer(CharServerIndex) = currentField
+                                My.Settings.CharacterServers.Add(CharacterServer(CharServerIndex))
                                 characterserver_convert_next = False
                             End If
                             If currentField = "CharacterServerName" Then
