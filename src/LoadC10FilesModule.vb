@@ -18,8 +18,8 @@ Module LoadC10FilesModule
         ' Ears, wrists and fingers appear twice in the export under the same location text. These
         ' flags send the first occurrence to the left row and every later one to the right row.
         Dim EarsFilled As Boolean = False
-        Dim LeftHandPopulated As Boolean = False
-        Dim RightHandPopulated As Boolean = False
+        Dim EarSlot1Filled As Boolean = False
+        Dim EarSlot2Filled As Boolean = False
         Dim WristsFilled As Boolean = False
         ' Augment flags are kept per slot number and apart from the item flag. The second Wrist or
         ' Fingers line sets its augment flags, so augments go to the row of the item they follow.
@@ -94,13 +94,13 @@ Module LoadC10FilesModule
                             currentRow.Slot = fields(4)
                             ' The header line (location "Location") and empty slots are built as
                             ' rows but never added to the table.
-                            If "" & currentRow.Location <> "Location" Then
-                                If "" & currentRow.Name <> "Empty" Then
+                            If currentRow.Location <> "Location" Then
+                                If currentRow.Name <> "Empty" Then
                                     ' Shared bank lines are added only while SharedWrite is False.
                                     ' It is set True once this file has been read. Any later load
                                     ' that makes the same check skips them, so the shared bank is
                                     ' listed once.
-                                    If Not (SharedWrite And "" & currentRow.FileName = "<shared>") Then
+                                    If Not (SharedWrite And currentRow.FileName = "<shared>") Then
                                         MainForm.DataSet1.Items.Rows.Add(currentRow)
                                     End If
                                 End If
@@ -128,20 +128,20 @@ Module LoadC10FilesModule
                                         MainForm.C10WornDataGridView.Rows.Item(3).Cells(4).Value = fields(2)
                                     End If
                                 Case "Ear-Slot1"
-                                    If LeftHandPopulated = False Then
+                                    If EarSlot1Filled = False Then
                                         MainForm.C10WornDataGridView.Rows.Item(0).Cells(5).Value = fields(1)
                                         MainForm.C10WornDataGridView.Rows.Item(0).Cells(8).Value = fields(2)
-                                        LeftHandPopulated = True
+                                        EarSlot1Filled = True
                                     Else
                                         MainForm.C10WornDataGridView.Rows.Item(3).Cells(5).Value = fields(1)
                                         MainForm.C10WornDataGridView.Rows.Item(3).Cells(8).Value = fields(2)
                                     End If
 
                                 Case "Ear-Slot2"
-                                    If RightHandPopulated = False Then
+                                    If EarSlot2Filled = False Then
                                         MainForm.C10WornDataGridView.Rows.Item(0).Cells(9).Value = fields(1)
                                         MainForm.C10WornDataGridView.Rows.Item(0).Cells(12).Value = fields(2)
-                                        RightHandPopulated = True
+                                        EarSlot2Filled = True
                                     Else
                                         MainForm.C10WornDataGridView.Rows.Item(3).Cells(9).Value = fields(1)
                                         MainForm.C10WornDataGridView.Rows.Item(3).Cells(12).Value = fields(2)
@@ -151,8 +151,8 @@ Module LoadC10FilesModule
                                     MainForm.C10WornDataGridView.Rows.Item(1).Cells(0).Value = "Head"
                                     MainForm.C10WornDataGridView.Rows.Item(1).Cells(1).Value = fields(1)
                                     MainForm.C10WornDataGridView.Rows.Item(1).Cells(4).Value = fields(2)
-                                    LeftHandPopulated = True
-                                    RightHandPopulated = True
+                                    EarSlot1Filled = True
+                                    EarSlot2Filled = True
                                 Case "Head-Slot1"
                                     MainForm.C10WornDataGridView.Rows.Item(1).Cells(5).Value = fields(1)
                                     MainForm.C10WornDataGridView.Rows.Item(1).Cells(8).Value = fields(2)

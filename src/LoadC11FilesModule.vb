@@ -19,23 +19,19 @@ Module LoadC11FilesModule
         ' IndexOutOfRangeException, which the Try below does not catch.
         Dim NewString() As String
 
-        ' Each flag records whether the upper row of a paired slot has been filled, and each is
-        ' tested by exactly one case below. LeftEarMove serves Ear, RightEarMove serves Ear-Slot1
-        ' and LeftWristMove serves Ear-Slot2. RightWristMove, LeftFingerMove, RightFingerMove and
-        ' PotionBeltMove serve Wrist, Wrist-Slot1, Wrist-Slot2 and Wrist-Slot3. BeltMove, BagMove
-        ' and MainHandMove serve Fingers, Fingers-Slot1 and Fingers-Slot2. The first line fills
-        ' the upper row of the pair and the next line fills the lower row. A third line overwrites
-        ' the lower row.
-        Dim LeftEarMove As Boolean = False
-        Dim RightEarMove As Boolean = False
-        Dim LeftWristMove As Boolean = False
-        Dim RightWristMove As Boolean = False
-        Dim LeftFingerMove As Boolean = False
-        Dim RightFingerMove As Boolean = False
-        Dim PotionBeltMove As Boolean = False
-        Dim BeltMove As Boolean = False
-        Dim BagMove As Boolean = False
-        Dim MainHandMove As Boolean = False
+        ' Each flag records whether the upper row of the paired slot it is named after has been
+        ' filled. The first line fills the upper row of the pair and the next line fills the lower
+        ' row. A third line overwrites the lower row.
+        Dim EarMove As Boolean = False
+        Dim EarSlot1Move As Boolean = False
+        Dim EarSlot2Move As Boolean = False
+        Dim WristMove As Boolean = False
+        Dim WristSlot1Move As Boolean = False
+        Dim WristSlot2Move As Boolean = False
+        Dim WristSlot3Move As Boolean = False
+        Dim FingersMove As Boolean = False
+        Dim FingersSlot1Move As Boolean = False
+        Dim FingersSlot2Move As Boolean = False
 
 
         ' Set Worn Equipment grid headers to not wrap
@@ -131,11 +127,11 @@ Module LoadC11FilesModule
                             ' The first Ear line becomes Left Ear in row 0 and the second becomes
                             ' Right Ear in row 3. Head and Face sit in rows 1 and 2 between them.
                             Case "Ear"
-                                If LeftEarMove = False Then
+                                If EarMove = False Then
                                     MainForm.C11WornDataGridView.Rows(0).Cells(0).Value = "Left Ear"
                                     MainForm.C11WornDataGridView.Rows(0).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(0).Cells(4).Value = NewString(2)
-                                    LeftEarMove = True
+                                    EarMove = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(3).Cells(0).Value = "Right Ear"
                                     MainForm.C11WornDataGridView.Rows(3).Cells(1).Value = NewString(1)
@@ -145,20 +141,20 @@ Module LoadC11FilesModule
                             ' Ear augments pair the same way: the first Ear-Slot1 line goes to row
                             ' 0 and later ones to row 3.
                             Case "Ear-Slot1"
-                                If RightEarMove = False Then
+                                If EarSlot1Move = False Then
                                     MainForm.C11WornDataGridView.Rows(0).Cells(5).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(0).Cells(8).Value = NewString(2)
-                                    RightEarMove = True
+                                    EarSlot1Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(3).Cells(5).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(3).Cells(8).Value = NewString(2)
                                 End If
 
                             Case "Ear-Slot2"
-                                If LeftWristMove = False Then
+                                If EarSlot2Move = False Then
                                     MainForm.C11WornDataGridView.Rows(0).Cells(9).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(0).Cells(12).Value = NewString(2)
-                                    LeftWristMove = True
+                                    EarSlot2Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(3).Cells(9).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(3).Cells(12).Value = NewString(2)
@@ -174,8 +170,8 @@ Module LoadC11FilesModule
                                 ' augments off row 0 when the first ear had none. It holds only
                                 ' while the Head line is read after the first ear's augments and
                                 ' before the second ear's.
-                                RightEarMove = True
-                                LeftWristMove = True
+                                EarSlot1Move = True
+                                EarSlot2Move = True
 
                             Case "Head-Slot1"
                                 MainForm.C11WornDataGridView.Rows(1).Cells(5).Value = NewString(1)
@@ -293,35 +289,35 @@ Module LoadC11FilesModule
                             Case "Wrist"
                                 ' Wrists pair into rows 10 and 11. The second Wrist line also sets
                                 ' the wrist augment flags, so its augments fill row 11.
-                                If RightWristMove = False Then
+                                If WristMove = False Then
                                     MainForm.C11WornDataGridView.Rows(10).Cells(0).Value = "Left Wrist"
                                     MainForm.C11WornDataGridView.Rows(10).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(10).Cells(4).Value = NewString(2)
-                                    RightWristMove = True
+                                    WristMove = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                     MainForm.C11WornDataGridView.Rows(11).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(11).Cells(4).Value = NewString(2)
-                                    LeftFingerMove = True
-                                    RightFingerMove = True
-                                    PotionBeltMove = True
+                                    WristSlot1Move = True
+                                    WristSlot2Move = True
+                                    WristSlot3Move = True
                                 End If
 
                             Case "Wrist-Slot1"
-                                If LeftFingerMove = False Then
+                                If WristSlot1Move = False Then
                                     MainForm.C11WornDataGridView.Rows(10).Cells(5).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(10).Cells(8).Value = NewString(2)
-                                    LeftFingerMove = True
+                                    WristSlot1Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(11).Cells(5).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(11).Cells(8).Value = NewString(2)
                                 End If
 
                             Case "Wrist-Slot2"
-                                If RightFingerMove = False Then
+                                If WristSlot2Move = False Then
                                     MainForm.C11WornDataGridView.Rows(10).Cells(9).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(10).Cells(12).Value = NewString(2)
-                                    RightFingerMove = True
+                                    WristSlot2Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(11).Cells(9).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(11).Cells(12).Value = NewString(2)
@@ -330,10 +326,10 @@ Module LoadC11FilesModule
                             ' The third wrist augment uses cells 13 and 16 in the same row as its
                             ' wrist.
                             Case "Wrist-Slot3"   ' happened Nov, 2023
-                                If PotionBeltMove = False Then
+                                If WristSlot3Move = False Then
                                     MainForm.C11WornDataGridView.Rows(10).Cells(13).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(10).Cells(16).Value = NewString(2)
-                                    PotionBeltMove = True
+                                    WristSlot3Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(11).Cells(13).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(11).Cells(16).Value = NewString(2)
@@ -406,34 +402,34 @@ Module LoadC11FilesModule
                             Case "Fingers"
                                 ' Fingers pair into rows 16 and 17, and each Fingers-Slot kind
                                 ' pairs on its own flag.
-                                If BeltMove = False Then
+                                If FingersMove = False Then
                                     MainForm.C11WornDataGridView.Rows(16).Cells(0).Value = "Left Finger"
                                     MainForm.C11WornDataGridView.Rows(16).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(16).Cells(4).Value = NewString(2)
-                                    BeltMove = True
+                                    FingersMove = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                     MainForm.C11WornDataGridView.Rows(17).Cells(1).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(17).Cells(4).Value = NewString(2)
-                                    BagMove = True
-                                    MainHandMove = True
+                                    FingersSlot1Move = True
+                                    FingersSlot2Move = True
                                 End If
 
                             Case "Fingers-Slot1"
-                                If BagMove = False Then
+                                If FingersSlot1Move = False Then
                                     MainForm.C11WornDataGridView.Rows(16).Cells(5).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(16).Cells(8).Value = NewString(2)
-                                    BagMove = True
+                                    FingersSlot1Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(17).Cells(5).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(17).Cells(8).Value = NewString(2)
                                 End If
 
                             Case "Fingers-Slot2"
-                                If MainHandMove = False Then
+                                If FingersSlot2Move = False Then
                                     MainForm.C11WornDataGridView.Rows(16).Cells(9).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(16).Cells(12).Value = NewString(2)
-                                    MainHandMove = True
+                                    FingersSlot2Move = True
                                 Else
                                     MainForm.C11WornDataGridView.Rows(17).Cells(9).Value = NewString(1)
                                     MainForm.C11WornDataGridView.Rows(17).Cells(12).Value = NewString(2)
@@ -583,8 +579,6 @@ Module LoadC11FilesModule
                         ' Sets NewString to the row.
                         NewString = C11CSVReader.ReadFields()
 
-                        ' Sets REFile = File Name
-                        Dim REFile = NewString(0)
 
                         ' The field map is 0 Location, 1 REName, 2 Name, 3 REOwner, 5 ID and 6
                         ' Count. Field 4 is not read. Every row gets the Real Estate file name, so

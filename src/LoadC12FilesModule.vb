@@ -436,7 +436,6 @@ Module LoadC12FilesModule
                             ' seven fields raises IndexOutOfRangeException, which the catch below
                             ' does not handle.
                             Dim strFields() As String = parser.ReadFields()
-                            Dim FileName = strFields(0)
                             drItems = MainForm.DataSet1.Items.NewItemsRow()
                             ' Every row from this file is tagged as real estate, whatever its
                             ' location, so none of it is treated as shared.

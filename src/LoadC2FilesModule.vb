@@ -17,15 +17,15 @@ Module LoadC2FilesModule
         ' These flags record that the left row of a pair has been filled. They start False on
         ' every call, so each load begins with the left rows.
         Dim EarL As Boolean = False
-        Dim C2AugL As Boolean = False
-        Dim C2AugR As Boolean = False
+        Dim EarAug1L As Boolean = False
+        Dim EarAug2L As Boolean = False
         Dim WristL As Boolean = False
-        Dim WristAugL As Boolean = False
-        Dim WristAugR As Boolean = False
-        Dim C2AugC As Boolean = False
+        Dim WristAug1L As Boolean = False
+        Dim WristAug2L As Boolean = False
+        Dim WristAug3L As Boolean = False
         Dim RingL As Boolean = False
-        Dim C2RingL As Boolean = False
-        Dim C2RingR As Boolean = False
+        Dim RingAug1L As Boolean = False
+        Dim RingAug2L As Boolean = False
 
 
         ' Header text stays on one line instead of wrapping.
@@ -130,19 +130,19 @@ Module LoadC2FilesModule
                                 Case "Ear-Slot1"
                                     ' The first Ear-Slot1 line fills row 0; later ones go to row
                                     ' 3. Ear-Slot2 follows the same rule with cells 9 and 12.
-                                    If Not C2AugL Then
+                                    If Not EarAug1L Then
                                         MainForm.C2WornDataGridView.Rows(0).Cells(5).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(0).Cells(8).Value = fields(2)
-                                        C2AugL = True
+                                        EarAug1L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(3).Cells(5).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(3).Cells(8).Value = fields(2)
                                     End If
                                 Case "Ear-Slot2"
-                                    If Not C2AugR Then
+                                    If Not EarAug2L Then
                                         MainForm.C2WornDataGridView.Rows(0).Cells(9).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(0).Cells(12).Value = fields(2)
-                                        C2AugR = True
+                                        EarAug2L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(3).Cells(9).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(3).Cells(12).Value = fields(2)
@@ -155,8 +155,8 @@ Module LoadC2FilesModule
                                     ' Ear-Slot1 or Ear-Slot2 line after this point goes to the
                                     ' right-ear row 3, even when the left ear had no augment lines
                                     ' of its own.
-                                    C2AugL = True
-                                    C2AugR = True
+                                    EarAug1L = True
+                                    EarAug2L = True
                                 Case "Head-Slot1"
                                     MainForm.C2WornDataGridView.Rows(1).Cells(5).Value = fields(1)
                                     MainForm.C2WornDataGridView.Rows(1).Cells(8).Value = fields(2)
@@ -255,33 +255,33 @@ Module LoadC2FilesModule
                                         MainForm.C2WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C2WornDataGridView.Rows(11).Cells(1).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(11).Cells(4).Value = fields(2)
-                                        WristAugL = True
-                                        WristAugR = True
-                                        C2AugC = True
+                                        WristAug1L = True
+                                        WristAug2L = True
+                                        WristAug3L = True
                                     End If
                                 Case "Wrist-Slot1"
-                                    If Not WristAugL Then
+                                    If Not WristAug1L Then
                                         MainForm.C2WornDataGridView.Rows(10).Cells(5).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(10).Cells(8).Value = fields(2)
-                                        WristAugL = True
+                                        WristAug1L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(11).Cells(5).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(11).Cells(8).Value = fields(2)
                                     End If
                                 Case "Wrist-Slot2"
-                                    If Not WristAugR Then
+                                    If Not WristAug2L Then
                                         MainForm.C2WornDataGridView.Rows(10).Cells(9).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(10).Cells(12).Value = fields(2)
-                                        WristAugR = True
+                                        WristAug2L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(11).Cells(9).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(11).Cells(12).Value = fields(2)
                                     End If
                                 Case "Wrist-Slot3"
-                                    If Not C2AugC Then
+                                    If Not WristAug3L Then
                                         MainForm.C2WornDataGridView.Rows(10).Cells(13).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(10).Cells(16).Value = fields(2)
-                                        C2AugC = True
+                                        WristAug3L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(11).Cells(13).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(11).Cells(16).Value = fields(2)
@@ -348,23 +348,23 @@ Module LoadC2FilesModule
                                         MainForm.C2WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C2WornDataGridView.Rows(17).Cells(1).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(17).Cells(4).Value = fields(2)
-                                        C2RingL = True
-                                        C2RingR = True
+                                        RingAug1L = True
+                                        RingAug2L = True
                                     End If
                                 Case "Fingers-Slot1"
-                                    If Not C2RingL Then
+                                    If Not RingAug1L Then
                                         MainForm.C2WornDataGridView.Rows(16).Cells(5).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(16).Cells(8).Value = fields(2)
-                                        C2RingL = True
+                                        RingAug1L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(17).Cells(5).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(17).Cells(8).Value = fields(2)
                                     End If
                                 Case "Fingers-Slot2"
-                                    If Not C2RingR Then
+                                    If Not RingAug2L Then
                                         MainForm.C2WornDataGridView.Rows(16).Cells(9).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(16).Cells(12).Value = fields(2)
-                                        C2RingR = True
+                                        RingAug2L = True
                                     Else
                                         MainForm.C2WornDataGridView.Rows(17).Cells(9).Value = fields(1)
                                         MainForm.C2WornDataGridView.Rows(17).Cells(12).Value = fields(2)

@@ -12,8 +12,8 @@ Module LoadC5FilesModule
 
         'Variables used to track if the first of a slot that exists twice in the C5Worn DGV is added.
         Dim C5LeftEar As Boolean = 0
-        Dim C5RightSlot1 As Boolean = 0
-        Dim C5RightSlot2 As Boolean = 0
+        Dim C5EarSlot1 As Boolean = 0
+        Dim C5EarSlot2 As Boolean = 0
         Dim C5LeftWrist As Boolean = 0
         Dim C5WristSlot1 As Boolean = 0
         Dim C5WristSlot2 As Boolean = 0
@@ -131,19 +131,19 @@ Module LoadC5FilesModule
                                     ' Ear-Slot1 line goes to row 0 and any later one to row 3.
                                     ' Head also sets this flag, so the switch can happen before
                                     ' any ear slot is seen.
-                                    If C5RightSlot1 = 0 Then
+                                    If C5EarSlot1 = 0 Then
                                         MainForm.C5WornDataGridView.Rows(0).Cells(5).Value = CurrentRow(1)
                                         MainForm.C5WornDataGridView.Rows(0).Cells(8).Value = CurrentRow(2)
-                                        C5RightSlot1 = True
+                                        C5EarSlot1 = True
                                     Else
                                         MainForm.C5WornDataGridView.Rows(3).Cells(5).Value = CurrentRow(1)
                                         MainForm.C5WornDataGridView.Rows(3).Cells(8).Value = CurrentRow(2)
                                     End If
                                 Case "Ear-Slot2"
-                                    If C5RightSlot2 = 0 Then
+                                    If C5EarSlot2 = 0 Then
                                         MainForm.C5WornDataGridView.Rows(0).Cells(9).Value = CurrentRow(1)
                                         MainForm.C5WornDataGridView.Rows(0).Cells(12).Value = CurrentRow(2)
-                                        C5RightSlot2 = True
+                                        C5EarSlot2 = True
                                     Else
                                         MainForm.C5WornDataGridView.Rows(3).Cells(9).Value = CurrentRow(1)
                                         MainForm.C5WornDataGridView.Rows(3).Cells(12).Value = CurrentRow(2)
@@ -156,8 +156,8 @@ Module LoadC5FilesModule
                                     ' line goes to the Right Ear row (row 3). The first ear's
                                     ' slots land on row 0 only if they come before Head in the
                                     ' file.
-                                    C5RightSlot1 = True
-                                    C5RightSlot2 = True
+                                    C5EarSlot1 = True
+                                    C5EarSlot2 = True
                                 Case "Head-Slot1"
                                     MainForm.C5WornDataGridView.Rows(1).Cells(5).Value = CurrentRow(1)
                                     MainForm.C5WornDataGridView.Rows(1).Cells(8).Value = CurrentRow(2)
@@ -465,7 +465,6 @@ Module LoadC5FilesModule
                     Do While ReaderInv.EndOfData = False
                         Try
                             CurrentRow = ReaderInv.ReadFields
-                            Dim UCCurrentRowString0 As String = CurrentRow(0)
 
                             NewInventoryRow = MainForm.DataSet1.Items.NewItemsRow 'Create new row in the Master Inventory table
 

@@ -15,14 +15,14 @@ Module LoadC7FilesModule
         ' These flags start False on every call. Each one records whether the left-side row of a
         ' paired slot has been filled, covering ears, wrists, fingers and their augment positions.
         Dim R1LeftEarLoaded As Boolean = False
-        Dim R4RightEarLoaded As Boolean = False
+        Dim R4EarSlot1Loaded As Boolean = False
         Dim R4EarSlot2Loaded As Boolean = False
         Dim R7LeftWristLoaded As Boolean = False
-        Dim R8RightWristLoaded As Boolean = False
+        Dim R8WristSlot1Loaded As Boolean = False
         Dim R8WristSlot2Loaded As Boolean = False
         Dim R8WristSlot3Loaded As Boolean = False
         Dim R17LeftFingerLoaded As Boolean = False
-        Dim R18RightFingerLoaded As Boolean = False
+        Dim R18FingerSlot1Loaded As Boolean = False
         Dim R18FingerSlot2Loaded As Boolean = False
 
         Dim C7WornDataGridViewRowCells() As String
@@ -131,10 +131,10 @@ Module LoadC7FilesModule
                                 ' line came before it, so slots pair with ears only by their order
                                 ' in the file.
                                 Case "Ear-Slot1"
-                                    If R4RightEarLoaded = False Then
+                                    If R4EarSlot1Loaded = False Then
                                         MainForm.C7WornDataGridView.Rows(0).Cells(5).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(0).Cells(8).Value = C7currentRow(2)
-                                        R4RightEarLoaded = True
+                                        R4EarSlot1Loaded = True
                                     Else
                                         MainForm.C7WornDataGridView.Rows(3).Cells(5).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(3).Cells(8).Value = C7currentRow(2)
@@ -155,7 +155,7 @@ Module LoadC7FilesModule
                                     ' Reading Head marks the left-ear slot 1 and slot 2 positions
                                     ' as taken. Any Ear-Slot1 or Ear-Slot2 line that comes after
                                     ' Head in the file is written to the right-ear row 3.
-                                    R4RightEarLoaded = True
+                                    R4EarSlot1Loaded = True
                                     R4EarSlot2Loaded = True
                                 Case "Head-Slot1"
                                     MainForm.C7WornDataGridView.Rows(1).Cells(5).Value = C7currentRow(1)
@@ -252,15 +252,15 @@ Module LoadC7FilesModule
                                         MainForm.C7WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C7WornDataGridView.Rows(11).Cells(1).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(11).Cells(4).Value = C7currentRow(2)
-                                        R8RightWristLoaded = True
+                                        R8WristSlot1Loaded = True
                                         R8WristSlot2Loaded = True
                                         R8WristSlot3Loaded = True
                                     End If
                                 Case "Wrist-Slot1"
-                                    If R8RightWristLoaded = False Then
+                                    If R8WristSlot1Loaded = False Then
                                         MainForm.C7WornDataGridView.Rows(10).Cells(5).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(10).Cells(8).Value = C7currentRow(2)
-                                        R8RightWristLoaded = True
+                                        R8WristSlot1Loaded = True
                                     Else
                                         MainForm.C7WornDataGridView.Rows(11).Cells(5).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(11).Cells(8).Value = C7currentRow(2)
@@ -342,14 +342,14 @@ Module LoadC7FilesModule
                                         MainForm.C7WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C7WornDataGridView.Rows(17).Cells(1).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(17).Cells(4).Value = C7currentRow(2)
-                                        R18RightFingerLoaded = True
+                                        R18FingerSlot1Loaded = True
                                         R18FingerSlot2Loaded = True
                                     End If
                                 Case "Fingers-Slot1"
-                                    If R18RightFingerLoaded = False Then
+                                    If R18FingerSlot1Loaded = False Then
                                         MainForm.C7WornDataGridView.Rows(16).Cells(5).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(16).Cells(8).Value = C7currentRow(2)
-                                        R18RightFingerLoaded = True
+                                        R18FingerSlot1Loaded = True
                                     Else
                                         MainForm.C7WornDataGridView.Rows(17).Cells(5).Value = C7currentRow(1)
                                         MainForm.C7WornDataGridView.Rows(17).Cells(8).Value = C7currentRow(2)
@@ -520,7 +520,7 @@ Module LoadC7FilesModule
                 ' raw text would be.
                 MainForm.C7RERichTextBox.Text = "The file " & C7REFileLocation & " cannot be found."
 
-                Dim C7RERileInfo As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(C7REFileLocation)
+                Dim C7REFileInfo As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(C7REFileLocation)
                 MainForm.C7RawRETabPage.Text = CharacterName(7) & "-RealEstate.txt (not found)"
 
             End If

@@ -15,15 +15,15 @@ Module LoadC9FilesModule
         ' has been placed: the first goes to the left row, and every later one overwrites the
         ' right row. The flags are local, so each call starts over.
         Dim LeftEar As Boolean = False
-        Dim LeftEar2 As Boolean = False
-        Dim Neck2 As Boolean = False
+        Dim LeftEarSlot1 As Boolean = False
+        Dim LeftEarSlot2 As Boolean = False
         Dim LeftWrist As Boolean = False
         Dim LeftFinger As Boolean = False
-        Dim RightFinger As Boolean = False
-        Dim RightFinger2 As Boolean = False
-        Dim LeftWrist2 As Boolean = False
-        Dim RightWrist2 As Boolean = False
-        Dim RightWrist3 As Boolean = False
+        Dim LeftFingerSlot1 As Boolean = False
+        Dim LeftFingerSlot2 As Boolean = False
+        Dim LeftWristSlot1 As Boolean = False
+        Dim LeftWristSlot2 As Boolean = False
+        Dim LeftWristSlot3 As Boolean = False
 
 
         ' Keeps the column headers on a single line.
@@ -126,21 +126,21 @@ Module LoadC9FilesModule
                                         MainForm.C9WornDataGridView.Rows(3).Cells(4).Value = Currentline(2)
                                     End If
                                 Case "Ear-Slot1"
-                                    If LeftEar2 = False Then
+                                    If LeftEarSlot1 = False Then
                                         MainForm.C9WornDataGridView.Rows(0).Cells(5).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(0).Cells(8).Value = Currentline(2)
-                                        LeftEar2 = True
+                                        LeftEarSlot1 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(3).Cells(5).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(3).Cells(8).Value = Currentline(2)
                                     End If
                                 Case "Ear-Slot2"
-                                    ' Neck2 tracks Ear-Slot2: the first occurrence goes to row 0,
+                                    ' LeftEarSlot2 tracks Ear-Slot2: the first occurrence goes to row 0,
                                     ' and later ones go to row 3.
-                                    If Neck2 = False Then
+                                    If LeftEarSlot2 = False Then
                                         MainForm.C9WornDataGridView.Rows(0).Cells(9).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(0).Cells(12).Value = Currentline(2)
-                                        Neck2 = True
+                                        LeftEarSlot2 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(3).Cells(9).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(3).Cells(12).Value = Currentline(2)
@@ -155,8 +155,8 @@ Module LoadC9FilesModule
                                     ' Ear-Slot1 or Ear-Slot2 line after it goes to the right-ear
                                     ' row 3, even when the first ear had no augment lines. Rows 0
                                     ' and 3 hold the two ears, with Head and Face between them.
-                                    LeftEar2 = True
-                                    Neck2 = True
+                                    LeftEarSlot1 = True
+                                    LeftEarSlot2 = True
                                 Case "Head-Slot1"
                                     MainForm.C9WornDataGridView.Rows(1).Cells(5).Value = Currentline(1)
                                     MainForm.C9WornDataGridView.Rows(1).Cells(8).Value = Currentline(2)
@@ -263,34 +263,34 @@ Module LoadC9FilesModule
                                         MainForm.C9WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C9WornDataGridView.Rows(11).Cells(1).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(11).Cells(4).Value = Currentline(2)
-                                        LeftWrist2 = True
-                                        RightWrist2 = True
-                                        RightWrist3 = True
+                                        LeftWristSlot1 = True
+                                        LeftWristSlot2 = True
+                                        LeftWristSlot3 = True
                                     End If
                                 Case "Wrist-Slot1"
-                                    If LeftWrist2 = False Then
+                                    If LeftWristSlot1 = False Then
                                         MainForm.C9WornDataGridView.Rows(10).Cells(5).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(10).Cells(8).Value = Currentline(2)
-                                        LeftWrist2 = True
+                                        LeftWristSlot1 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(11).Cells(5).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(11).Cells(8).Value = Currentline(2)
                                     End If
                                 Case "Wrist-Slot2"
-                                    If RightWrist2 = False Then
+                                    If LeftWristSlot2 = False Then
                                         MainForm.C9WornDataGridView.Rows(10).Cells(9).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(10).Cells(12).Value = Currentline(2)
-                                        RightWrist2 = True
+                                        LeftWristSlot2 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(11).Cells(9).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(11).Cells(12).Value = Currentline(2)
                                     End If
 
                                 Case "Wrist-Slot3"
-                                    If RightWrist3 = False Then
+                                    If LeftWristSlot3 = False Then
                                         MainForm.C9WornDataGridView.Rows(10).Cells(13).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(10).Cells(16).Value = Currentline(2)
-                                        RightWrist3 = True
+                                        LeftWristSlot3 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(11).Cells(13).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(11).Cells(16).Value = Currentline(2)
@@ -359,27 +359,27 @@ Module LoadC9FilesModule
                                         MainForm.C9WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C9WornDataGridView.Rows(17).Cells(1).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(17).Cells(4).Value = Currentline(2)
-                                        RightFinger = True
-                                        RightFinger2 = True
+                                        LeftFingerSlot1 = True
+                                        LeftFingerSlot2 = True
                                     End If
 
                                 Case "Fingers-Slot1"
-                                    ' RightFinger guards Fingers-Slot1 on the left-finger row 16,
-                                    ' and later lines go to row 17. RightFinger2 does the same for
+                                    ' LeftFingerSlot1 guards Fingers-Slot1 on the left-finger row 16,
+                                    ' and later lines go to row 17. LeftFingerSlot2 does the same for
                                     ' Fingers-Slot2.
-                                    If RightFinger = False Then
+                                    If LeftFingerSlot1 = False Then
                                         MainForm.C9WornDataGridView.Rows(16).Cells(5).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(16).Cells(8).Value = Currentline(2)
-                                        RightFinger = True
+                                        LeftFingerSlot1 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(17).Cells(5).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(17).Cells(8).Value = Currentline(2)
                                     End If
                                 Case "Fingers-Slot2"
-                                    If RightFinger2 = False Then
+                                    If LeftFingerSlot2 = False Then
                                         MainForm.C9WornDataGridView.Rows(16).Cells(9).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(16).Cells(12).Value = Currentline(2)
-                                        RightFinger2 = True
+                                        LeftFingerSlot2 = True
                                     Else
                                         MainForm.C9WornDataGridView.Rows(17).Cells(9).Value = Currentline(1)
                                         MainForm.C9WornDataGridView.Rows(17).Cells(12).Value = Currentline(2)
@@ -497,7 +497,6 @@ Module LoadC9FilesModule
                     While Not REParser.EndOfData
                         Try
                             RECurrentLine = REParser.ReadFields()
-                            Dim RECategory As String = RECurrentLine(0)
 
                             ADatarow = MainForm.DataSet1.Items.NewItemsRow()
                             ' The fields used are 0 location, 1 REName, 2 item name, 3 REOwner, 5

@@ -105,9 +105,7 @@ Module LoadCxFilesModule
             ' end of the list when there is none. A tag in one of the last two positions throws
             ' ArgumentOutOfRangeException.
             Do While i < WornGeneralList.Count AndAlso Not WornGeneralList(i) = "General 1"
-                Dim strCxFileData As String
-                strCxFileData = WornGeneralList(i)
-                Select Case strCxFileData
+                Select Case WornGeneralList(i)
                     Case "Ear"
                         ' The first Ear entry fills the Left Ear row (0) and the second fills the
                         ' Right Ear row (3). A third or later Ear entry is ignored.
@@ -747,7 +745,6 @@ Module LoadCxFilesModule
                                 ' to 6). A shorter line throws IndexOutOfRangeException, which the
                                 ' Catch below does not handle.
                                 REStrFileInput = REParser.ReadFields()
-                                Dim LocationName As String = REStrFileInput(0)
                                 ProcessRealEstate = MainForm.DataSet1.Items.NewItemsRow
                                 ' The " (Real Estate)" suffix marks these rows apart from other
                                 ' rows in the same Items table that carry a plain file or
