@@ -205,7 +205,7 @@ Module TreeViewAdvModule
                                 ' VB Trim strips only spaces, so the tab kept by Right on a
                                 ' doubled-tab line is removed here with Replace. The node text above
                                 ' uses String.Trim, which already drops it.
-                                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & " > " & searchWord3 & " > " & Replace(Trim(extractWord), Chr(9), "") & vbNewLine
+                                MainForm.AchievementsSearchResultsTextBox.Text &= " • " & searchWordRoot & " > " & searchWord & " > " & searchWord3 & " > " & Replace(Trim(extractWord), vbTab, "") & vbNewLine
                             End If
                         End If
 
