@@ -15,15 +15,15 @@ Module LoadC6FilesModule
         Dim currentRowX() As String
 
         Dim blnLeftEar As Boolean = False
-        Dim blnLeftEar2 As Boolean = False
-        Dim blnLeftEar3 As Boolean = False
+        Dim blnLeftEarSlot1 As Boolean = False
+        Dim blnLeftEarSlot2 As Boolean = False
         Dim blnLeftWrist As Boolean = False
-        Dim blnLeftWrist2 As Boolean = False
-        Dim blnLeftWrist3 As Boolean = False
-        Dim blnLeftWrist4 As Boolean = False
+        Dim blnLeftWristSlot1 As Boolean = False
+        Dim blnLeftWristSlot2 As Boolean = False
+        Dim blnLeftWristSlot3 As Boolean = False
         Dim blnLeftFinger As Boolean = False
-        Dim blnLeftFinger2 As Boolean = False
-        Dim blnLeftFinger3 As Boolean = False
+        Dim blnLeftFingerSlot1 As Boolean = False
+        Dim blnLeftFingerSlot2 As Boolean = False
 
         ' Keeps each column header on one line.
         MainForm.C6WornDataGridView.ColumnHeadersDefaultCellStyle.WrapMode = DataGridViewTriState.False
@@ -142,20 +142,20 @@ Module LoadC6FilesModule
                                     End If
 
                                 Case "Ear-Slot1"
-                                    If blnLeftEar2 = False Then
+                                    If blnLeftEarSlot1 = False Then
                                         MainForm.C6WornDataGridView.Rows(0).Cells(5).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(0).Cells(8).Value = currentRowX(2)
-                                        blnLeftEar2 = True
+                                        blnLeftEarSlot1 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(3).Cells(5).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(3).Cells(8).Value = currentRowX(2)
                                     End If
 
                                 Case "Ear-Slot2"
-                                    If blnLeftEar3 = False Then
+                                    If blnLeftEarSlot2 = False Then
                                         MainForm.C6WornDataGridView.Rows(0).Cells(9).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(0).Cells(12).Value = currentRowX(2)
-                                        blnLeftEar3 = True
+                                        blnLeftEarSlot2 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(3).Cells(9).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(3).Cells(12).Value = currentRowX(2)
@@ -170,8 +170,8 @@ Module LoadC6FilesModule
                                     ' row (3), even when the first ear had no augment rows of its
                                     ' own. This depends on the first ear's slot rows coming before
                                     ' Head in the file.
-                                    blnLeftEar2 = True
-                                    blnLeftEar3 = True
+                                    blnLeftEarSlot1 = True
+                                    blnLeftEarSlot2 = True
 
                                 Case "Head-Slot1"
                                     MainForm.C6WornDataGridView.Rows(1).Cells(5).Value = currentRowX(1)
@@ -294,36 +294,36 @@ Module LoadC6FilesModule
                                         MainForm.C6WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C6WornDataGridView.Rows(11).Cells(1).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(11).Cells(4).Value = currentRowX(2)
-                                        blnLeftWrist2 = True
-                                        blnLeftWrist3 = True
-                                        blnLeftWrist4 = True
+                                        blnLeftWristSlot1 = True
+                                        blnLeftWristSlot2 = True
+                                        blnLeftWristSlot3 = True
                                     End If
 
                                 Case "Wrist-Slot1"
-                                    If blnLeftWrist2 = False Then
+                                    If blnLeftWristSlot1 = False Then
                                         MainForm.C6WornDataGridView.Rows(10).Cells(5).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(10).Cells(8).Value = currentRowX(2)
-                                        blnLeftWrist2 = True
+                                        blnLeftWristSlot1 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(11).Cells(5).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(11).Cells(8).Value = currentRowX(2)
                                     End If
 
                                 Case "Wrist-Slot2"
-                                    If blnLeftWrist3 = False Then
+                                    If blnLeftWristSlot2 = False Then
                                         MainForm.C6WornDataGridView.Rows(10).Cells(9).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(10).Cells(12).Value = currentRowX(2)
-                                        blnLeftWrist3 = True
+                                        blnLeftWristSlot2 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(11).Cells(9).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(11).Cells(12).Value = currentRowX(2)
                                     End If
 
                                 Case "Wrist-Slot3"
-                                    If blnLeftWrist4 = False Then
+                                    If blnLeftWristSlot3 = False Then
                                         MainForm.C6WornDataGridView.Rows(10).Cells(13).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(10).Cells(16).Value = currentRowX(2)
-                                        blnLeftWrist4 = True
+                                        blnLeftWristSlot3 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(11).Cells(13).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(11).Cells(16).Value = currentRowX(2)
@@ -404,25 +404,25 @@ Module LoadC6FilesModule
                                         MainForm.C6WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C6WornDataGridView.Rows(17).Cells(1).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(17).Cells(4).Value = currentRowX(2)
-                                        blnLeftFinger2 = True
-                                        blnLeftFinger3 = True
+                                        blnLeftFingerSlot1 = True
+                                        blnLeftFingerSlot2 = True
                                     End If
 
                                 Case "Fingers-Slot1"
-                                    If blnLeftFinger2 = False Then
+                                    If blnLeftFingerSlot1 = False Then
                                         MainForm.C6WornDataGridView.Rows(16).Cells(5).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(16).Cells(8).Value = currentRowX(2)
-                                        blnLeftFinger2 = True
+                                        blnLeftFingerSlot1 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(17).Cells(5).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(17).Cells(8).Value = currentRowX(2)
                                     End If
 
                                 Case "Fingers-Slot2"
-                                    If blnLeftFinger3 = False Then
+                                    If blnLeftFingerSlot2 = False Then
                                         MainForm.C6WornDataGridView.Rows(16).Cells(9).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(16).Cells(12).Value = currentRowX(2)
-                                        blnLeftFinger3 = True
+                                        blnLeftFingerSlot2 = True
                                     Else
                                         MainForm.C6WornDataGridView.Rows(17).Cells(9).Value = currentRowX(1)
                                         MainForm.C6WornDataGridView.Rows(17).Cells(12).Value = currentRowX(2)

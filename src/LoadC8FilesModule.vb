@@ -12,14 +12,14 @@ Module LoadC8FilesModule
         ' These flags record whether the first of a paired slot (ears, wrists, fingers) and each
         ' of its augment slots has been seen. They start False on every call, so pairing restarts
         ' with each load.
-        Dim MyFoundSlot1 As Boolean = False
-        Dim MyFoundSlot2 As Boolean = False
-        Dim MyFoundSlot3 As Boolean = False
-        Dim MyFoundWS1 As Boolean = False
-        Dim MyFoundWS2 As Boolean = False, MyFoundWS3 As Boolean = False
-        Dim MyFoundWS4 As Boolean = False
-        Dim MyFoundR1 As Boolean = False, MyFoundR2 As Boolean = False
-        Dim MyFoundR3 As Boolean = False
+        Dim MyFoundEar As Boolean = False
+        Dim MyFoundEarSlot1 As Boolean = False
+        Dim MyFoundEarSlot2 As Boolean = False
+        Dim MyFoundWrist As Boolean = False
+        Dim MyFoundWS1 As Boolean = False, MyFoundWS2 As Boolean = False
+        Dim MyFoundWS3 As Boolean = False
+        Dim MyFoundRing As Boolean = False, MyFoundR1 As Boolean = False
+        Dim MyFoundR2 As Boolean = False
 
         MainForm.C8WornDataGridView.ColumnHeadersDefaultCellStyle.WrapMode = DataGridViewTriState.[False]
         ' Clearing first keeps a reload from adding another 23 rows below the old ones.
@@ -105,30 +105,30 @@ Module LoadC8FilesModule
                                     ' line would overwrite row 3. Each augment slot keeps its own
                                     ' flag, so Ear-Slot1 and Ear-Slot2 lines pick a side by their
                                     ' own order, not by the item line they follow.
-                                    If MyFoundSlot1 = False Then
+                                    If MyFoundEar = False Then
                                         MainForm.C8WornDataGridView.Rows(0).Cells(0).Value = "Left Ear"
                                         MainForm.C8WornDataGridView.Rows(0).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(0).Cells(4).Value = currentRow(2)
-                                        MyFoundSlot1 = True
+                                        MyFoundEar = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(3).Cells(0).Value = "Right Ear"
                                         MainForm.C8WornDataGridView.Rows(3).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(3).Cells(4).Value = currentRow(2)
                                     End If
                                 Case "Ear-Slot1"
-                                    If MyFoundSlot2 = False Then
+                                    If MyFoundEarSlot1 = False Then
                                         MainForm.C8WornDataGridView.Rows(0).Cells(5).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(0).Cells(8).Value = currentRow(2)
-                                        MyFoundSlot2 = True
+                                        MyFoundEarSlot1 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(3).Cells(5).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(3).Cells(8).Value = currentRow(2)
                                     End If
                                 Case "Ear-Slot2"
-                                    If MyFoundSlot3 = False Then
+                                    If MyFoundEarSlot2 = False Then
                                         MainForm.C8WornDataGridView.Rows(0).Cells(9).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(0).Cells(12).Value = currentRow(2)
-                                        MyFoundSlot3 = True
+                                        MyFoundEarSlot2 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(3).Cells(9).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(3).Cells(12).Value = currentRow(2)
@@ -137,12 +137,12 @@ Module LoadC8FilesModule
                                     MainForm.C8WornDataGridView.Rows(1).Cells(0).Value = "Head"
                                     MainForm.C8WornDataGridView.Rows(1).Cells(1).Value = currentRow(1)
                                     MainForm.C8WornDataGridView.Rows(1).Cells(4).Value = currentRow(2)
-                                    ' Once Head is read, MyFoundSlot2 and MyFoundSlot3 are True.
+                                    ' Once Head is read, MyFoundEarSlot1 and MyFoundEarSlot2 are True.
                                     ' Any later Ear-Slot1 or Ear-Slot2 line then fills the right
                                     ' ear row 3, even if no left ear augment line has been read
                                     ' yet.
-                                    MyFoundSlot2 = True
-                                    MyFoundSlot3 = True
+                                    MyFoundEarSlot1 = True
+                                    MyFoundEarSlot2 = True
                                 Case "Head-Slot1"
                                     MainForm.C8WornDataGridView.Rows(1).Cells(5).Value = currentRow(1)
                                     MainForm.C8WornDataGridView.Rows(1).Cells(8).Value = currentRow(2)
@@ -232,42 +232,42 @@ Module LoadC8FilesModule
                                     ' This uses the same pairing as the ears. The first Wrist line
                                     ' fills row 10 and later ones fill row 11, with a separate
                                     ' flag for each augment slot.
-                                    If MyFoundWS1 = False Then
+                                    If MyFoundWrist = False Then
                                         MainForm.C8WornDataGridView.Rows(10).Cells(0).Value = "Left Wrist"
                                         MainForm.C8WornDataGridView.Rows(10).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(10).Cells(4).Value = currentRow(2)
-                                        MyFoundWS1 = True
+                                        MyFoundWrist = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(11).Cells(0).Value = "Right Wrist"
                                         MainForm.C8WornDataGridView.Rows(11).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(11).Cells(4).Value = currentRow(2)
+                                        MyFoundWS1 = True
                                         MyFoundWS2 = True
                                         MyFoundWS3 = True
-                                        MyFoundWS4 = True
                                     End If
                                 Case "Wrist-Slot1"
-                                    If MyFoundWS2 = False Then
+                                    If MyFoundWS1 = False Then
                                         MainForm.C8WornDataGridView.Rows(10).Cells(5).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(10).Cells(8).Value = currentRow(2)
-                                        MyFoundWS2 = True
+                                        MyFoundWS1 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(11).Cells(5).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(11).Cells(8).Value = currentRow(2)
                                     End If
                                 Case "Wrist-Slot2"
-                                    If MyFoundWS3 = False Then
+                                    If MyFoundWS2 = False Then
                                         MainForm.C8WornDataGridView.Rows(10).Cells(9).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(10).Cells(12).Value = currentRow(2)
-                                        MyFoundWS3 = True
+                                        MyFoundWS2 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(11).Cells(9).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(11).Cells(12).Value = currentRow(2)
                                     End If
                                 Case "Wrist-Slot3"
-                                    If MyFoundWS4 = False Then
+                                    If MyFoundWS3 = False Then
                                         MainForm.C8WornDataGridView.Rows(10).Cells(13).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(10).Cells(16).Value = currentRow(2)
-                                        MyFoundWS4 = True
+                                        MyFoundWS3 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(11).Cells(13).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(11).Cells(16).Value = currentRow(2)
@@ -325,32 +325,32 @@ Module LoadC8FilesModule
                                     ' This uses the same pairing for fingers. The first Fingers
                                     ' line fills row 16 and later ones fill row 17, with a
                                     ' separate flag for each augment slot.
-                                    If MyFoundR1 = False Then
+                                    If MyFoundRing = False Then
                                         MainForm.C8WornDataGridView.Rows(16).Cells(0).Value = "Left Finger"
                                         MainForm.C8WornDataGridView.Rows(16).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(16).Cells(4).Value = currentRow(2)
-                                        MyFoundR1 = True
+                                        MyFoundRing = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(17).Cells(0).Value = "Right Finger"
                                         MainForm.C8WornDataGridView.Rows(17).Cells(1).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(17).Cells(4).Value = currentRow(2)
+                                        MyFoundR1 = True
                                         MyFoundR2 = True
-                                        MyFoundR3 = True
                                     End If
                                 Case "Fingers-Slot1"
-                                    If MyFoundR2 = False Then
+                                    If MyFoundR1 = False Then
                                         MainForm.C8WornDataGridView.Rows(16).Cells(5).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(16).Cells(8).Value = currentRow(2)
-                                        MyFoundR2 = True
+                                        MyFoundR1 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(17).Cells(5).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(17).Cells(8).Value = currentRow(2)
                                     End If
                                 Case "Fingers-Slot2"
-                                    If MyFoundR3 = False Then
+                                    If MyFoundR2 = False Then
                                         MainForm.C8WornDataGridView.Rows(16).Cells(9).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(16).Cells(12).Value = currentRow(2)
-                                        MyFoundR3 = True
+                                        MyFoundR2 = True
                                     Else
                                         MainForm.C8WornDataGridView.Rows(17).Cells(9).Value = currentRow(1)
                                         MainForm.C8WornDataGridView.Rows(17).Cells(12).Value = currentRow(2)
