@@ -184,50 +184,46 @@ Module LoadCharactersModule
         Dim WordNumber, InvCounts As Integer
         Dim CharacterInventoryStringList As New List(Of String)  'Lists each word separated by tab as a character string
 
-        ' Flags for labels that occur more than once. Count1Name/Count2Name: first and second Ear.
-        ' Count3Name–Count14Name: first and second Ear-Slot1 to Ear-Slot6, in pairs.
-        ' Count15Name/Count16Name: first and second Wrist. Count17Name–Count20Name, Count26Name
-        ' and Count27Name: first Wrist-Slot1 to Wrist-Slot6. Count21Name: first Fingers.
-        ' Count22Name–Count25Name, Count28Name and Count29Name: first Fingers-Slot1 to
-        ' Fingers-Slot6.
-        Dim Count1Name, Count2Name, Count3Name, Count4Name, Count5Name As Boolean
-        Dim Count6Name, Count7Name, Count8Name, Count9Name, Count10Name As Boolean
-        Dim Count11Name, Count12Name, Count13Name, Count14Name, Count15Name As Boolean
-        Dim Count16Name, Count17Name, Count18Name, Count19Name, Count20Name As Boolean
-        Dim Count21Name, Count22Name, Count23Name, Count24Name, Count25Name As Boolean
-        Dim Count26Name, Count27Name, Count28Name, Count29Name As Boolean
+        ' Flags for labels that occur more than once: each records that the left or right row of
+        ' the label it is named after has been filled.
+        Dim LeftEarFilled, RightEarFilled, LeftEarSlot1Filled, RightEarSlot1Filled, LeftEarSlot2Filled As Boolean
+        Dim RightEarSlot2Filled, LeftEarSlot3Filled, RightEarSlot3Filled, LeftEarSlot4Filled, RightEarSlot4Filled As Boolean
+        Dim LeftEarSlot5Filled, RightEarSlot5Filled, LeftEarSlot6Filled, RightEarSlot6Filled, LeftWristFilled As Boolean
+        Dim RightWristFilled, LeftWristSlot1Filled, LeftWristSlot2Filled, LeftWristSlot3Filled, LeftWristSlot4Filled As Boolean
+        Dim LeftFingerFilled, LeftFingerSlot1Filled, LeftFingerSlot2Filled, LeftFingerSlot3Filled, LeftFingerSlot4Filled As Boolean
+        Dim LeftWristSlot5Filled, LeftWristSlot6Filled, LeftFingerSlot5Filled, LeftFingerSlot6Filled As Boolean
 
         ' Every load starts with nothing placed, so which row a repeated label fills depends only
         ' on the order of labels in the current file.
-        Count1Name = False
-        Count2Name = False
-        Count3Name = False
-        Count4Name = False
-        Count5Name = False
-        Count6Name = False
-        Count7Name = False
-        Count8Name = False
-        Count9Name = False
-        Count10Name = False
-        Count11Name = False
-        Count12Name = False
-        Count13Name = False
-        Count14Name = False
-        Count15Name = False
-        Count16Name = False
-        Count17Name = False
-        Count18Name = False
-        Count19Name = False
-        Count20Name = False
-        Count21Name = False
-        Count22Name = False
-        Count23Name = False
-        Count24Name = False
-        Count25Name = False
-        Count26Name = False
-        Count27Name = False
-        Count28Name = False
-        Count29Name = False
+        LeftEarFilled = False
+        RightEarFilled = False
+        LeftEarSlot1Filled = False
+        RightEarSlot1Filled = False
+        LeftEarSlot2Filled = False
+        RightEarSlot2Filled = False
+        LeftEarSlot3Filled = False
+        RightEarSlot3Filled = False
+        LeftEarSlot4Filled = False
+        RightEarSlot4Filled = False
+        LeftEarSlot5Filled = False
+        RightEarSlot5Filled = False
+        LeftEarSlot6Filled = False
+        RightEarSlot6Filled = False
+        LeftWristFilled = False
+        RightWristFilled = False
+        LeftWristSlot1Filled = False
+        LeftWristSlot2Filled = False
+        LeftWristSlot3Filled = False
+        LeftWristSlot4Filled = False
+        LeftFingerFilled = False
+        LeftFingerSlot1Filled = False
+        LeftFingerSlot2Filled = False
+        LeftFingerSlot3Filled = False
+        LeftFingerSlot4Filled = False
+        LeftWristSlot5Filled = False
+        LeftWristSlot6Filled = False
+        LeftFingerSlot5Filled = False
+        LeftFingerSlot6Filled = False
 
         '   Clear datagridview)
         MainForm.WornDataGridView.Rows.Clear()
@@ -398,9 +394,9 @@ Module LoadCharactersModule
                         z = InvCounts - 1
 
                     ' The first Ear fills row 0 (Left Ear) and the second fills row 3 (Right Ear).
-                    ' Any further Ear is ignored, because Count2Name stays set.
+                    ' Any further Ear is ignored, because RightEarFilled stays set.
                     Case Is = "Ear"
-                        If Count1Name = False Then
+                        If LeftEarFilled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(1).Value = CharacterInventoryStringList(z + 1)
 
                             ' A "0" is not written, so its cell stays empty. The rows are created
@@ -409,132 +405,132 @@ Module LoadCharactersModule
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(2).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count1Name = True
+                            LeftEarFilled = True
                         Else
-                            If Count2Name = False Then
+                            If RightEarFilled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(1).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(2).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count2Name = True
+                                RightEarFilled = True
                             End If
                         End If
 
                     ' The first Ear-Slot1 fills row 0, the next fills row 3, and any later one is
-                    ' ignored. Count3Name is also set when Head is read, so from Head on,
+                    ' ignored. LeftEarSlot1Filled is also set when Head is read, so from Head on,
                     ' Ear-Slot1 fills row 3 even if no Ear-Slot1 came before it.
                     Case Is = "Ear-Slot1"
-                        If Count3Name = False Then
+                        If LeftEarSlot1Filled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(5).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(6).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count3Name = True
+                            LeftEarSlot1Filled = True
                         Else
-                            If Count4Name = False Then
+                            If RightEarSlot1Filled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(5).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(6).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count4Name = True
+                                RightEarSlot1Filled = True
                             End If
                         End If
 
                     Case Is = "Ear-Slot2"
-                        If Count5Name = False Then
+                        If LeftEarSlot2Filled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(9).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(10).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count5Name = True
+                            LeftEarSlot2Filled = True
                         Else
-                            If Count6Name = False Then
+                            If RightEarSlot2Filled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(9).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(10).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count6Name = True
+                                RightEarSlot2Filled = True
                             End If
                         End If
 
                     Case Is = "Ear-Slot3"
-                        If Count7Name = False Then
+                        If LeftEarSlot3Filled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(13).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(14).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count7Name = True
+                            LeftEarSlot3Filled = True
                         Else
-                            If Count8Name = False Then
+                            If RightEarSlot3Filled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(13).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(14).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count8Name = True
+                                RightEarSlot3Filled = True
                             End If
                         End If
 
                     Case Is = "Ear-Slot4"
-                        If Count9Name = False Then
+                        If LeftEarSlot4Filled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(17).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(18).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count9Name = True
+                            LeftEarSlot4Filled = True
                         Else
-                            If Count10Name = False Then
+                            If RightEarSlot4Filled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(17).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(18).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count10Name = True
+                                RightEarSlot4Filled = True
                             End If
                         End If
 
                     Case Is = "Ear-Slot5"
-                        If Count11Name = False Then
+                        If LeftEarSlot5Filled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(21).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(22).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count11Name = True
+                            LeftEarSlot5Filled = True
                         Else
-                            If Count12Name = False Then
+                            If RightEarSlot5Filled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(21).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(22).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count12Name = True
+                                RightEarSlot5Filled = True
                             End If
                         End If
 
                     Case Is = "Ear-Slot6"
-                        If Count13Name = False Then
+                        If LeftEarSlot6Filled = False Then
                             MainForm.WornDataGridView.Rows(0).Cells(25).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(0).Cells(26).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count13Name = True
+                            LeftEarSlot6Filled = True
                         Else
-                            If Count14Name = False Then
+                            If RightEarSlot6Filled = False Then
                                 MainForm.WornDataGridView.Rows(3).Cells(25).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(3).Cells(26).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count14Name = True
+                                RightEarSlot6Filled = True
                             End If
                         End If
 
@@ -548,14 +544,14 @@ Module LoadCharactersModule
                         End If
                         ' Marks the first of every Ear-SlotN as already placed. Slot labels read
                         ' after Head therefore go to row 3 (Right Ear), whether or not the earlier
-                        ' ear had a line for that slot. Count1Name and Count2Name are not touched
-                        ' here.
-                        Count3Name = True
-                        Count5Name = True
-                        Count7Name = True
-                        Count9Name = True
-                        Count11Name = True
-                        Count13Name = True
+                        ' ear had a line for that slot. LeftEarFilled and RightEarFilled are not
+                        ' touched here.
+                        LeftEarSlot1Filled = True
+                        LeftEarSlot2Filled = True
+                        LeftEarSlot3Filled = True
+                        LeftEarSlot4Filled = True
+                        LeftEarSlot5Filled = True
+                        LeftEarSlot6Filled = True
 
 
                     Case Is = "Head-Slot1"
@@ -1002,43 +998,42 @@ Module LoadCharactersModule
                     ' ignored. The second also sets every Wrist-SlotN flag, so its augments go to
                     ' row 11 even when the first wrist had none.
                     Case Is = "Wrist"
-                        If Count15Name = False Then
+                        If LeftWristFilled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(1).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(2).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count15Name = True
+                            LeftWristFilled = True
                         Else
-                            If Count16Name = False Then
+                            If RightWristFilled = False Then
                                 MainForm.WornDataGridView.Rows(11).Cells(1).Value = CharacterInventoryStringList(z + 1)
 
                                 If CharacterInventoryStringList(z + 2) <> "0" Then
                                     MainForm.WornDataGridView.Rows(11).Cells(2).Value = CharacterInventoryStringList(z + 2)
                                 End If
-                                Count16Name = True
-                                Count17Name = True
-                                Count18Name = True
-                                Count19Name = True
-                                Count20Name = True
-                                Count26Name = True
-                                Count27Name = True
+                                RightWristFilled = True
+                                LeftWristSlot1Filled = True
+                                LeftWristSlot2Filled = True
+                                LeftWristSlot3Filled = True
+                                LeftWristSlot4Filled = True
+                                LeftWristSlot5Filled = True
+                                LeftWristSlot6Filled = True
                             End If
                         End If
 
 
                     ' Only the first Wrist-Slot1 fills row 10. This case has no second flag, so
                     ' every later one overwrites row 11, last one wins. Wrist-Slot2 to Wrist-Slot6
-                    ' work the same with Count18Name, Count19Name, Count20Name, Count26Name and
-                    ' Count27Name.
+                    ' work the same with their own flags.
                     Case Is = "Wrist-Slot1"
-                        If Count17Name = False Then
+                        If LeftWristSlot1Filled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(5).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(6).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count17Name = True
+                            LeftWristSlot1Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(5).Value = CharacterInventoryStringList(z + 1)
 
@@ -1048,13 +1043,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Wrist-Slot2"
-                        If Count18Name = False Then
+                        If LeftWristSlot2Filled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(9).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(10).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count18Name = True
+                            LeftWristSlot2Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(9).Value = CharacterInventoryStringList(z + 1)
 
@@ -1065,13 +1060,13 @@ Module LoadCharactersModule
 
 
                     Case Is = "Wrist-Slot3"
-                        If Count19Name = False Then
+                        If LeftWristSlot3Filled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(13).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(14).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count19Name = True
+                            LeftWristSlot3Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(13).Value = CharacterInventoryStringList(z + 1)
 
@@ -1081,13 +1076,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Wrist-Slot4"
-                        If Count20Name = False Then
+                        If LeftWristSlot4Filled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(17).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(18).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count20Name = True
+                            LeftWristSlot4Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(17).Value = CharacterInventoryStringList(z + 1)
 
@@ -1098,13 +1093,13 @@ Module LoadCharactersModule
 
 
                     Case Is = "Wrist-Slot5"
-                        If Count26Name = False Then
+                        If LeftWristSlot5Filled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(21).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(22).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count26Name = True
+                            LeftWristSlot5Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(21).Value = CharacterInventoryStringList(z + 1)
 
@@ -1114,13 +1109,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Wrist-Slot6"
-                        If Count27Name = False Then
+                        If LeftWristSlot6Filled = False Then
                             MainForm.WornDataGridView.Rows(10).Cells(25).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(10).Cells(26).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count27Name = True
+                            LeftWristSlot6Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(11).Cells(25).Value = CharacterInventoryStringList(z + 1)
 
@@ -1138,14 +1133,14 @@ Module LoadCharactersModule
                         End If
 
                         ' From Legs on, every Wrist-SlotN label goes to row 11 (Right Wrist)
-                        ' without needing an earlier one to have filled row 10. Count15Name and
-                        ' Count16Name are left as they are.
-                        Count17Name = True
-                        Count18Name = True
-                        Count19Name = True
-                        Count20Name = True
-                        Count26Name = True
-                        Count27Name = True
+                        ' without needing an earlier one to have filled row 10. LeftWristFilled and
+                        ' RightWristFilled are left as they are.
+                        LeftWristSlot1Filled = True
+                        LeftWristSlot2Filled = True
+                        LeftWristSlot3Filled = True
+                        LeftWristSlot4Filled = True
+                        LeftWristSlot5Filled = True
+                        LeftWristSlot6Filled = True
 
 
                     Case Is = "Legs-Slot1"
@@ -1366,39 +1361,38 @@ Module LoadCharactersModule
                     ' sets every Fingers-SlotN flag, so its augments go to row 17. Unlike Ear and
                     ' Wrist, no flag stops a third.
                     Case Is = "Fingers"
-                        If Count21Name = False Then
+                        If LeftFingerFilled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(1).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(2).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count21Name = True
+                            LeftFingerFilled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(1).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(17).Cells(2).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count22Name = True
-                            Count23Name = True
-                            Count24Name = True
-                            Count25Name = True
-                            Count28Name = True
-                            Count29Name = True
+                            LeftFingerSlot1Filled = True
+                            LeftFingerSlot2Filled = True
+                            LeftFingerSlot3Filled = True
+                            LeftFingerSlot4Filled = True
+                            LeftFingerSlot5Filled = True
+                            LeftFingerSlot6Filled = True
                         End If
 
 
                     ' Each Fingers-SlotN follows the same rule: the first fills row 16 and the
-                    ' rest fill row 17. The flags used are Count22Name–Count25Name, Count28Name
-                    ' and Count29Name.
+                    ' rest fill row 17, each with its own flag.
                     Case Is = "Fingers-Slot1"
-                        If Count22Name = False Then
+                        If LeftFingerSlot1Filled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(5).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(6).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count22Name = True
+                            LeftFingerSlot1Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(5).Value = CharacterInventoryStringList(z + 1)
 
@@ -1409,13 +1403,13 @@ Module LoadCharactersModule
 
 
                     Case Is = "Fingers-Slot2"
-                        If Count23Name = False Then
+                        If LeftFingerSlot2Filled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(9).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(10).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count23Name = True
+                            LeftFingerSlot2Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(9).Value = CharacterInventoryStringList(z + 1)
 
@@ -1425,13 +1419,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Fingers-Slot3"
-                        If Count24Name = False Then
+                        If LeftFingerSlot3Filled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(13).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(14).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count24Name = True
+                            LeftFingerSlot3Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(13).Value = CharacterInventoryStringList(z + 1)
 
@@ -1441,13 +1435,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Fingers-Slot4"
-                        If Count25Name = False Then
+                        If LeftFingerSlot4Filled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(17).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(18).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count25Name = True
+                            LeftFingerSlot4Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(17).Value = CharacterInventoryStringList(z + 1)
 
@@ -1457,13 +1451,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Fingers-Slot5"
-                        If Count28Name = False Then
+                        If LeftFingerSlot5Filled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(21).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(22).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count28Name = True
+                            LeftFingerSlot5Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(21).Value = CharacterInventoryStringList(z + 1)
 
@@ -1473,13 +1467,13 @@ Module LoadCharactersModule
                         End If
 
                     Case Is = "Fingers-Slot6"
-                        If Count29Name = False Then
+                        If LeftFingerSlot6Filled = False Then
                             MainForm.WornDataGridView.Rows(16).Cells(25).Value = CharacterInventoryStringList(z + 1)
 
                             If CharacterInventoryStringList(z + 2) <> "0" Then
                                 MainForm.WornDataGridView.Rows(16).Cells(26).Value = CharacterInventoryStringList(z + 2)
                             End If
-                            Count29Name = True
+                            LeftFingerSlot6Filled = True
                         Else
                             MainForm.WornDataGridView.Rows(17).Cells(25).Value = CharacterInventoryStringList(z + 1)
 
@@ -1497,14 +1491,14 @@ Module LoadCharactersModule
                         End If
 
                         ' From Power Source on, every Fingers-SlotN goes to row 17 (Right Finger).
-                        ' Count21Name is left as it is, so a later Fingers still follows its own
+                        ' LeftFingerFilled is left as it is, so a later Fingers still follows its own
                         ' flag.
-                        Count22Name = True
-                        Count23Name = True
-                        Count24Name = True
-                        Count25Name = True
-                        Count28Name = True
-                        Count29Name = True
+                        LeftFingerSlot1Filled = True
+                        LeftFingerSlot2Filled = True
+                        LeftFingerSlot3Filled = True
+                        LeftFingerSlot4Filled = True
+                        LeftFingerSlot5Filled = True
+                        LeftFingerSlot6Filled = True
 
                     Case Is = "Primary"
                         MainForm.WornDataGridView.Rows(19).Cells(1).Value = CharacterInventoryStringList(z + 1)
