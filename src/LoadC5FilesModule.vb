@@ -38,12 +38,12 @@ Module LoadC5FilesModule
             If IO.File.Exists(C5InvFile) Then 'Checks to see if the Inventory file exists
 
                 'Add the proper number of rows the the C5Worn TabPage
-                Dim Location As Short
+                Dim RowNumber As Short
                 Dim DefaultString As String() = {""}
                 ' The grid needs 23 rows, numbered 0 to 22, before any cell is set, because the
                 ' cases below write by fixed index up to row 22 (Ammo). If fewer rows are added,
                 ' the matching case throws an error that is not caught.
-                For Location = 1 To 23
+                For RowNumber = 1 To 23
                     MainForm.C5WornDataGridView.Rows.Add(DefaultString)
                 Next
 
