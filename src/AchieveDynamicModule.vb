@@ -309,7 +309,7 @@ Public Module AchieveDynamicModule
                 For index = 0 To AchieveDataTable.Rows.Count - 1
                     AchieveDataTableWords(AchieveDataTable.Rows.Item(index)("PATH").ToString)
                     If NodeFirstWord = AchPathFirstWord And NodeSecondWord = AchPathSecondWord And AchPathThirdWord <> "" Then
-                        ' The third argument, an Object holding the COMPLETED text, binds at run time to the image key.
+                        ' The third argument, an Object holding the COMPLETED text, binds at run time to the imageKey overload.
                         parentNode.Nodes.Add(NodeFirstWord & " > " & NodeSecondWord & " > " & AchPathThirdWord, AchPathThirdWord & " test",
                                              AchieveDataTable.Rows.Item(index)("COMPLETED"))
                     End If
